@@ -1,0 +1,527 @@
+Public Class frmOptions
+
+
+    Private m_bOpts As Boolean
+    Private m_iSkinIdx As Integer = -1
+
+
+    Private Sub frmOptions_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        ' Any close except one with DialogResult Cancel saves, including the title-bar close
+        ' button and OK after Close().
+        If Not (Me.DialogResult = DialogResult.Cancel) Then SaveSettings()
+
+        ' The tables are created in Load and dropped here, so each opening of the dialog starts
+        ' from the stored extension lists.
+        HashtableRegistry.DropTable("AudioOptions")
+        HashtableRegistry.DropTable("VideoOptions")
+
+        ' This list mirrors the AddHandler list in Load. A control added to one list must be added
+        ' to the other.
+        RemoveHandler chkG_Minimize.CheckedChanged, AddressOf chkChanged
+        RemoveHandler AutoScrollCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler AutoHighlightCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler MultiselectCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler VideoCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler CdDetectCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler CdPlayCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler CacheCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler chkG_Loop.CheckedChanged, AddressOf chkChanged
+        RemoveHandler MsnCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler RecursiveCheck.CheckedChanged, AddressOf chkChanged
+        RemoveHandler NoneRadio.CheckedChanged, AddressOf chkChanged
+        RemoveHandler DefaultRadio.CheckedChanged, AddressOf chkChanged
+        RemoveHandler DotsRadio.CheckedChanged, AddressOf chkChanged
+        RemoveHandler SolidRadio.CheckedChanged, AddressOf chkChanged
+        RemoveHandler CirclesRadio.CheckedChanged, AddressOf chkChanged
+        RemoveHandler SpectrumRadio1.CheckedChanged, AddressOf chkChanged
+        RemoveHandler SpectrumRadio2.CheckedChanged, AddressOf chkChanged
+        RemoveHandler OscRadio.CheckedChanged, AddressOf chkChanged
+
+    End Sub
+    Private Sub frmOptions_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+        ' A failing line is skipped and loading carries on, so a bad stored value leaves that
+        ' control as it was.
+        On Error Resume Next
+
+        Dim iOpt As Integer
+        Dim iCount() As String = Nothing
+
+        ' While m_bOpts is True, setting the controls from the saved settings raises change events
+        ' that must not enable Apply or alter the skin selection. The timer tick clears it once
+        ' loading is done.
+        m_bOpts = True
+
+        HashtableRegistry.CreateTable("AudioOptions")
+        HashtableRegistry.CreateTable("VideoOptions")
+
+        AddHandler chkG_Minimize.CheckedChanged, AddressOf chkChanged
+        AddHandler AutoScrollCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler AutoHighlightCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler MultiselectCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler VideoCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler CdDetectCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler CdPlayCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler CacheCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler chkG_Loop.CheckedChanged, AddressOf chkChanged
+        AddHandler MsnCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler RecursiveCheck.CheckedChanged, AddressOf chkChanged
+        AddHandler NoneRadio.CheckedChanged, AddressOf chkChanged
+        AddHandler DefaultRadio.CheckedChanged, AddressOf chkChanged
+        AddHandler DotsRadio.CheckedChanged, AddressOf chkChanged
+        AddHandler SolidRadio.CheckedChanged, AddressOf chkChanged
+        AddHandler CirclesRadio.CheckedChanged, AddressOf chkChanged
+        AddHandler SpectrumRadio1.CheckedChanged, AddressOf chkChanged
+        AddHandler SpectrumRadio2.CheckedChanged, AddressOf chkChanged
+        AddHandler OscRadio.CheckedChanged, AddressOf chkChanged
+
+        'Settings
+        OptionsTabs.SelectedIndex = SettingsAccessor.GetSettings().OTab
+        chkG_Minimize.Checked = SettingsAccessor.GetSettings().GMinimize
+        AutoScrollCheck.Checked = SettingsAccessor.GetSettings().GAutoScroll
+        AutoHighlightCheck.Checked = SettingsAccessor.GetSettings().GAutoHighlight
+        MultiselectCheck.Checked = SettingsAccessor.GetSettings().GMultiSelect
+        VideoCheck.Checked = SettingsAccessor.GetSettings().GVideo
+        CdDetectCheck.Checked = SettingsAccessor.GetSettings().GCDDetect
+        CdPlayCheck.Checked = SettingsAccessor.GetSettings().GCDPlay
+        CacheCheck.Checked = SettingsAccessor.GetSettings().GCache
+        chkG_Loop.Checked = SettingsAccessor.GetSettings().GLoop
+        MsnCheck.Checked = SettingsAccessor.GetSettings().GMsn
+
+        With SkinList
+            .Items.Clear()
+            For iOpt = 0 To SkinManager.SkinEntries.Count - 1
+                Dim oLVItem As New ListViewItem(SkinManager.SkinEntries(iOpt).Name)
+                oLVItem.SubItems.Add(SkinManager.SkinEntries(iOpt).Author)
+                oLVItem.SubItems.Add(SkinManager.SkinEntries(iOpt).Version)
+                ' The current skin is matched by full path without regard to case. It is
+                ' preselected and its index is recorded in m_iSkinIdx.
+                If StrComp(SkinManager.SkinEntries(iOpt).FullPath, DATools.Tools.MainDIR(SettingsAccessor.GetSettings().SkinFile), vbTextCompare) = 0 Then
+                    oLVItem.Selected = True
+                    m_iSkinIdx = iOpt
+                    SkinLoadButton.Enabled = True
+                    SkinPreviewButton.Enabled = True
+                End If
+                .Items.Add(oLVItem)
+            Next
+        End With
+
+        'Folders
+        RecursiveCheck.Checked = SettingsAccessor.GetSettings().MRecursive
+
+        'Audio 
+        If Not SettingsAccessor.GetSettings().MAudioExt Is Nothing Then
+            If SettingsAccessor.GetSettings().MAudioExt.Length > 0 Then
+                ' A stored list such as "MP3;Ogg" becomes the keys "mp3" and "ogg" with the value
+                ' "TRUE". An empty or missing list leaves the table empty.
+                iCount = SettingsAccessor.GetSettings().MAudioExt.Split(CChar(";"))
+                If Not iCount Is Nothing Then
+                    For iOpt = 0 To iCount.Length - 1
+                        HashtableRegistry.SetValue("AudioOptions", iCount(iOpt).ToLower, "TRUE")
+                    Next
+                End If
+            End If
+        End If
+        'Video
+        If Not SettingsAccessor.GetSettings().MVideoExt Is Nothing Then
+            If SettingsAccessor.GetSettings().MVideoExt.Length > 0 Then
+                iCount = SettingsAccessor.GetSettings().MVideoExt.Split(CChar(";"))
+                If Not iCount Is Nothing Then
+                    For iOpt = 0 To iCount.Length - 1
+                        HashtableRegistry.SetValue("VideoOptions", iCount(iOpt).ToLower, "TRUE")
+                    Next
+                End If
+            End If
+        End If
+        With FolderList.Items
+            .Item(0).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "audio")))
+            .Item(1).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "m3u")))
+            .Item(2).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "pls")))
+            If CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "itpc"))) AndAlso _
+                CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "pls"))) Then
+                .Item(3).Checked = True
+            Else
+                .Item(3).Checked = False
+            End If
+            .Item(4).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "cd")))
+            .Item(5).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "folder")))
+            .Item(6).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "cover")))
+            .Item(7).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "itunes")))
+            .Item(8).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "radio")))
+
+            .Item(9).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "video")))
+            .Item(10).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "subtitle")))
+            .Item(11).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "dvd")))
+            .Item(12).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "vcd")))
+            If CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "vcd"))) AndAlso _
+                CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "dvdts"))) Then
+                .Item(13).Checked = True
+            Else
+                .Item(13).Checked = False
+            End If
+
+            .Item(14).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "anim")))
+            .Item(15).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "animwatch")))
+        End With
+
+        ' Stored values 0 to 7 map to the radios in the order NoneRadio to OscRadio. Any other
+        ' value leaves no radio checked.
+        Select Case SettingsAccessor.GetSettings().SSpecStyle
+            Case 0
+                NoneRadio.Checked = True
+            Case 1
+                DefaultRadio.Checked = True
+            Case 2
+                DotsRadio.Checked = True
+            Case 3
+                SolidRadio.Checked = True
+            Case 4
+                CirclesRadio.Checked = True
+            Case 5
+                SpectrumRadio1.Checked = True
+            Case 6
+                SpectrumRadio2.Checked = True
+            Case 7
+                OscRadio.Checked = True
+        End Select
+
+        PluginList.Items.Clear()
+        ' Each row is shown as "Name (Version)" with image 0, in the order given by PluginsInfo.
+        With pCore.cBassMod.PluginsInfo
+            For iOpt = 0 To .PluginCount - 1
+                PluginList.Items.Add(.Names(iOpt) & " (" & .Version(iOpt) & ")", 0)
+            Next
+        End With
+        If PluginList.Items.Count > 0 Then
+            PluginClearButton.Enabled = True
+        End If
+
+        LoadTimer.Enabled = True
+
+    End Sub
+
+    Private Sub cmdApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
+
+        On Error Resume Next
+
+        SaveSettings()
+        ApplyButton.Enabled = False
+
+    End Sub
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
+
+        On Error Resume Next
+
+        ' Apply is enabled only while there are unsaved changes, so this save is skipped when
+        ' nothing has changed since the last save.
+        If ApplyButton.Enabled Then
+            SaveSettings()
+        End If
+
+        Close()
+
+    End Sub
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelCommand.Click
+
+        On Error Resume Next
+
+        Close()
+
+    End Sub
+
+    Private Sub tabOptions_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptionsTabs.SelectedIndexChanged
+        On Error Resume Next
+        ' Saved on every tab switch, so the dialog reopens on the last tab even after Cancel.
+        SettingsAccessor.GetSettings().OTab = OptionsTabs.SelectedIndex
+        SettingsAccessor.GetSettings().Save()
+    End Sub
+    Private Sub chkG_CDDetect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CdDetectCheck.CheckedChanged
+        On Error Resume Next
+        ' Autoplay can only be changed while CD detection is on.
+        CdPlayCheck.Enabled = CdDetectCheck.Checked
+    End Sub
+    ''' <summary>
+    ''' Shared by every checkbox and radio. It enables Apply only after loading has finished.
+    ''' </summary>
+    Private Sub chkChanged(ByVal sender As System.Object, ByVal e As EventArgs)
+
+        On Error Resume Next
+
+        If Not m_bOpts Then
+            ApplyButton.Enabled = True
+        End If
+
+    End Sub
+
+    Private Sub SaveSettings()
+
+        On Error Resume Next
+
+        SettingsAccessor.GetSettings().GMinimize = chkG_Minimize.Checked
+        SettingsAccessor.GetSettings().GAutoScroll = AutoScrollCheck.Checked
+        SettingsAccessor.GetSettings().GAutoHighlight = AutoHighlightCheck.Checked
+        SettingsAccessor.GetSettings().GMultiSelect = MultiselectCheck.Checked
+        SettingsAccessor.GetSettings().GVideo = VideoCheck.Checked
+        SettingsAccessor.GetSettings().GCDDetect = CdDetectCheck.Checked
+        SettingsAccessor.GetSettings().GCDPlay = CdPlayCheck.Checked
+        SettingsAccessor.GetSettings().GCache = CacheCheck.Checked
+        SettingsAccessor.GetSettings().GLoop = chkG_Loop.Checked
+        SettingsAccessor.GetSettings().GMsn = MsnCheck.Checked
+
+        SettingsAccessor.GetSettings().MRecursive = RecursiveCheck.Checked
+        Dim sCount As String = HashtableRegistry.GetValuesText("AudioOptions")
+        If Not sCount Is Nothing Then
+            If sCount.Length > 0 Then
+                ' The table text comes back separated by spaces and is stored separated by
+                ' semicolons, so "mp3 ogg" is stored as "mp3;ogg". An empty result is stored as
+                ' Nothing instead of "".
+                SettingsAccessor.GetSettings().MAudioExt = sCount.Replace(CChar(" "), CChar(";"))
+            Else
+                SettingsAccessor.GetSettings().MAudioExt = Nothing
+            End If
+        Else
+            SettingsAccessor.GetSettings().MAudioExt = Nothing
+        End If
+        sCount = HashtableRegistry.GetValuesText("VideoOptions")
+        If Not sCount Is Nothing Then
+            If sCount.Length > 0 Then
+                SettingsAccessor.GetSettings().MVideoExt = sCount.Replace(CChar(" "), CChar(";"))
+            Else
+                SettingsAccessor.GetSettings().MVideoExt = Nothing
+            End If
+        Else
+            SettingsAccessor.GetSettings().MVideoExt = Nothing
+        End If
+
+        ' If no radio is checked, SSpecStyle keeps its previous value.
+        If NoneRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 0
+        If DefaultRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 1
+        If DotsRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 2
+        If SolidRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 3
+        If CirclesRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 4
+        If SpectrumRadio1.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 5
+        If SpectrumRadio2.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 6
+        If OscRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 7
+
+        SettingsAccessor.GetSettings().Save()
+
+    End Sub
+
+    Private Sub lvSkins_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles SkinList.ItemSelectionChanged
+        On Error Resume Next
+        If Not m_bOpts Then
+            Dim oPoint As System.Drawing.Point
+            Dim itemSel As ListViewItem
+            With SkinList
+                ' The item under the mouse decides the selection rather than the event item. A
+                ' click on empty space clears m_iSkinIdx and disables both skin buttons.
+                oPoint = .PointToClient(Windows.Forms.Cursor.Position)
+                If Not IsNothing(oPoint) Then
+                    itemSel = .GetItemAt(oPoint.X, oPoint.Y)
+                    If Not IsNothing(itemSel) Then
+                        m_iSkinIdx = itemSel.Index
+                        SkinLoadButton.Enabled = True
+                        SkinPreviewButton.Enabled = True
+                    Else
+                        m_iSkinIdx = -1
+                        SkinLoadButton.Enabled = False
+                        SkinPreviewButton.Enabled = False
+                    End If
+                End If
+            End With
+        End If
+    End Sub
+    Private Sub lvSkins_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SkinLoadButton.Click
+        On Error Resume Next
+        If m_iSkinIdx > -1 Then
+            With SkinManager.SkinEntries(m_iSkinIdx)
+                Dim sFile As String = .FullPath
+                ' Nothing is applied when the chosen skin is already the current one (compared
+                ' without regard to case) or when its file no longer exists.
+                If Not StrComp(sFile, DATools.Tools.MainDIR(SettingsAccessor.GetSettings().SkinFile), vbTextCompare) = 0 Then
+                    If DATools.Tools.FileOrDirExists(sFile) Then
+                        SkinManager.ApplySkin(sFile)
+                    End If
+                End If
+            End With
+        End If
+    End Sub
+    Private Sub lvSkins_PreviewDoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SkinPreviewButton.Click
+        On Error Resume Next
+        If m_iSkinIdx > -1 Then
+            With SkinManager.SkinEntries(m_iSkinIdx)
+                ' The preview image is the file snap.bmp in the skin's own folder.
+                Dim sDAS As String = DATools.Tools.NoFile(.FullPath, False) & "snap.bmp"
+                Dim bmpSkin As Bitmap
+                If DATools.Tools.FileOrDirExists(sDAS) Then
+                    bmpSkin = New Bitmap(sDAS)
+                    With frmPreview
+                        ' The window is sized to fit the image plus the button row plus 2 px. For
+                        ' example, a 275×116 image with a 30 px button row gives a 275×148 client
+                        ' area.
+                        .ClientSize = New Size(bmpSkin.Width, bmpSkin.Height + .GetButtonsTable.Height + 2)
+                        .BackgroundImage = bmpSkin
+                        .ShowDialog(Me)
+                    End With
+                End If
+            End With
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Overloads the CheckedChanged handler of the same name and keeps the AudioOptions and
+    ''' VideoOptions tables in step with the FolderList checkboxes. Present keys mean "on" and
+    ''' removed keys mean "off".
+    ''' </summary>
+    Private Sub chkChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs) Handles FolderList.ItemChecked
+
+        On Error Resume Next
+
+        Dim sOrderM As String = "audio,m3u,pls,itpc,cd,folder,cover,itunes,radio"
+        Dim sOrderV As String = "video,subtitle,dvd,vcd,anim,animwatch"
+        Dim sOpMain() As String = Nothing
+        Dim sOpVideo() As String = Nothing
+
+        If Not m_bOpts Then
+            With FolderList.Items
+                sOpMain = sOrderM.Split(CChar(","))
+                sOpVideo = sOrderV.Split(CChar(","))
+                Select Case e.Item.Index
+                    ' Rows 0 to 2 map one to one onto the first three names in sOrderM.
+                    Case 0, 1, 2
+                        If .Item(e.Item.Index).Checked Then
+                            HashtableRegistry.SetValue("AudioOptions", sOpMain(e.Item.Index), "TRUE")
+                        Else
+                            HashtableRegistry.RemoveValue("AudioOptions", sOpMain(e.Item.Index))
+                        End If
+                    Case 4, 5, 6, 7, 8
+                        If .Item(e.Item.Index).Checked Then
+                            HashtableRegistry.SetValue("AudioOptions", sOpMain(e.Item.Index + 1), "TRUE")
+                        Else
+                            HashtableRegistry.RemoveValue("AudioOptions", sOpMain(e.Item.Index + 1))
+                        End If
+                    ' Row 3 turns both "itpc" and "pls" on or off together. On load it shows as
+                    ' checked only when both keys are present.
+                    Case 3
+                        If .Item(e.Item.Index).Checked Then
+                            HashtableRegistry.SetValue("AudioOptions", "itpc", "TRUE")
+                            HashtableRegistry.SetValue("AudioOptions", "pls", "TRUE")
+                        Else
+                            HashtableRegistry.RemoveValue("AudioOptions", "itpc")
+                            HashtableRegistry.RemoveValue("AudioOptions", "pls")
+                        End If
+                    ' Rows 9 to 12 map onto sOrderV from its start, so row 9 is "video" and row 12
+                    ' is "vcd".
+                    Case 9, 10, 11, 12
+                        If .Item(e.Item.Index).Checked Then
+                            HashtableRegistry.SetValue("VideoOptions", sOpVideo(e.Item.Index - 9), "TRUE")
+                        Else
+                            HashtableRegistry.RemoveValue("VideoOptions", sOpVideo(e.Item.Index - 9))
+                        End If
+                    Case 14, 15
+                        If .Item(e.Item.Index).Checked Then
+                            HashtableRegistry.SetValue("VideoOptions", sOpVideo(e.Item.Index - 8), "TRUE")
+                        Else
+                            HashtableRegistry.RemoveValue("VideoOptions", sOpVideo(e.Item.Index - 8))
+                        End If
+                    ' Row 13 pairs "vcd" with "dvdts" in the same way row 3 pairs "itpc" with
+                    ' "pls".
+                    Case 13
+                        If .Item(e.Item.Index).Checked Then
+                            HashtableRegistry.SetValue("VideoOptions", "vcd", "TRUE")
+                            HashtableRegistry.SetValue("VideoOptions", "dvdts", "TRUE")
+                        Else
+                            HashtableRegistry.RemoveValue("VideoOptions", "vcd")
+                            HashtableRegistry.RemoveValue("VideoOptions", "dvdts")
+                        End If
+                End Select
+            End With
+            ApplyButton.Enabled = True
+        End If
+
+    End Sub
+
+    Private Sub cmdP_Load_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PluginLoadButton.Click
+
+        On Error Resume Next
+
+        Dim iIdx As Integer
+        Dim sFilePath As String = Nothing
+
+        With PluginOpenDialog
+            .Title = My.Resources.ntfrmD2
+            .InitialDirectory = DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFolder)
+            .FileName = Nothing
+
+            If .ShowDialog(Me) = DialogResult.OK Then
+                sFilePath = .FileName
+                If Not sFilePath Is Nothing Then
+                    iIdx = pCore.cBassMod.LoadPlugin(sFilePath)
+                    ' LoadPlugin returns -1 on failure. On success the plugin's folder is
+                    ' remembered as the start folder for the next open dialog.
+                    If iIdx > -1 Then
+                        SettingsAccessor.GetSettings().MPluginFolder = DATools.Tools.MainDIR(DATools.Tools.NoFile(sFilePath, False))
+                        SettingsAccessor.GetSettings().Save()
+                        PluginList.Items.Add(pCore.cBassMod.PluginsInfo.Names(iIdx) & " (" & pCore.cBassMod.PluginsInfo.Version(iIdx) & ")", 0)
+                        If PluginList.Items.Count > 0 Then
+                            PluginClearButton.Enabled = True
+                        End If
+                    End If
+                End If
+            End If
+        End With
+
+    End Sub
+    Private Sub cmdP_Remove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PluginRemoveButton.Click
+
+        On Error Resume Next
+
+        ' Remove is enabled only while a row is selected, which gives item 0 here a value.
+        Dim iIdx As Integer = PluginList.SelectedIndices.Item(0)
+
+        ' The row position in PluginList is used as the index into MPluginFiles, so the list must
+        ' stay in the same order as that setting or the wrong plugin gets freed. The list row is
+        ' removed only when FreePlugin reports success.
+        If pCore.cBassMod.FreePlugin(DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFiles.Item(iIdx))) Then
+            PluginList.Items.RemoveAt(iIdx)
+        End If
+
+        PluginRemoveButton.Enabled = False
+        If PluginList.Items.Count = 0 Then
+            PluginClearButton.Enabled = False
+        End If
+
+    End Sub
+    Private Sub cmdP_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PluginClearButton.Click
+
+        On Error Resume Next
+
+        Dim iIdx As Integer
+        ' Walks backwards so each RemoveAt leaves the lower, still unvisited rows at their
+        ' positions. A plugin that fails to free keeps its row.
+        For iIdx = SettingsAccessor.GetSettings().MPluginFiles.Count - 1 To 0 Step -1
+            If pCore.cBassMod.FreePlugin(DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFiles.Item(iIdx))) Then
+                PluginList.Items.RemoveAt(iIdx)
+            End If
+        Next
+        PluginClearButton.Enabled = False
+
+    End Sub
+    Private Sub lstPlugins_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PluginList.SelectedIndexChanged
+
+        On Error Resume Next
+
+        PluginRemoveButton.Enabled = (PluginList.SelectedIndices.Count > 0)
+
+    End Sub
+
+    Private Sub tmrLoad_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadTimer.Tick
+        On Error Resume Next
+        ' Runs once. Clearing m_bOpts here, on a later message, lets the change events queued
+        ' during Load finish while the flag is still set.
+        LoadTimer.Enabled = False
+        m_bOpts = False
+    End Sub
+
+End Class
