@@ -7,7 +7,7 @@ Imports DATools
 Partial Public NotInheritable Class DataListBox
 
     ''' <summary>
-    ''' Indexing _items gets or sets an item's selected flag. GetData(i).db and .dc give the name
+    ''' Indexing _items gets or sets an item's selected flag. GetData(i).FText and .Time give the name
     ''' and duration text that Paint draws.
     ''' </summary>
     Public _items As cListBoxData
@@ -380,14 +380,14 @@ Partial Public NotInheritable Class DataListBox
 
                 textFlags = TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix Or TextFormatFlags.SingleLine Or TextFormatFlags.NoPadding
 
-                TextRenderer.DrawText(eventArgs.Graphics, Tools.NoExt(_items.GetData(Y).db, False), Font, rect, FillColor, textFlags)
+                TextRenderer.DrawText(eventArgs.Graphics, Tools.NoExt(_items.GetData(Y).FText, False), Font, rect, FillColor, textFlags)
 
                 rect.X = Me.Width - BorderRight - 3
                 rect.Width = BorderRight
 
                 textFlags = TextFormatFlags.NoPrefix Or TextFormatFlags.SingleLine Or TextFormatFlags.NoPadding
 
-                TextRenderer.DrawText(eventArgs.Graphics, _items.GetData(Y).dc, Font, rect, FillColor, textFlags)
+                TextRenderer.DrawText(eventArgs.Graphics, _items.GetData(Y).Time, Font, rect, FillColor, textFlags)
             End If
         Next Y
 

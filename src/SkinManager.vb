@@ -63,15 +63,15 @@ Module SkinManager
 
         If Tools.FileOrDirExists(sSkinfile) = True Then
             LoadSkinBitmaps(sSkinfile)  ' Update the global arrays
-            MyProjectHost.vz.xs.ResetSkin()
-            If MyProjectHost.vz.xt.Visible = True Then
-                MyProjectHost.vz.xt.ResetSkin()
+            My.MyProject.Forms.frmPlayer.ResetSkin()
+            If My.MyProject.Forms.frmPlaylist.Visible = True Then
+                My.MyProject.Forms.frmPlaylist.ResetSkin()
             End If
-            If MyProjectHost.vz.xq.Visible = True Then
-                MyProjectHost.vz.xq.ResetSkin()
+            If My.MyProject.Forms.frmEQ.Visible = True Then
+                My.MyProject.Forms.frmEQ.ResetSkin()
             End If
-            If MyProjectHost.vz.xw.Visible = True Then
-                MyProjectHost.vz.xw.ResetSkin()
+            If My.MyProject.Forms.frmVideo.Visible = True Then
+                My.MyProject.Forms.frmVideo.ResetSkin()
             End If
             ' The settings are saved only after the skin has been applied.
             SettingsAccessor.GetSettings.SkinFile = Tools.MainDIR(sSkinfile)                ' Update the user settings to reflect the new skin.
@@ -185,10 +185,10 @@ Module SkinManager
                 wnd.BackgroundImage = PlayerBitmaps(12)
 
                 'Backframe
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlayer).SpectrumDisplay, wnd.BackgroundImage)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlayer).PBSpec, wnd.BackgroundImage)
                 Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlayer).TitleDisplay, wnd.BackgroundImage)
                 Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlayer).BitRateDisplay, wnd.BackgroundImage)
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlayer).SampleRateDisplay, wnd.BackgroundImage)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlayer).pSample, wnd.BackgroundImage)
 
                 ' The volume and balance bars share PlayerBitmaps(16).
                 DirectCast(wndActive, frmPlayer).VolumeBar.SetBackImage(PlayerBitmaps(16))
@@ -207,36 +207,36 @@ Module SkinManager
             Case StringResources.GetString(-1397162480)
                 ' The background comes from ColorValues 6-8 and the text colour from 0-2. For
                 ' example, entries 6-8 of "20,20,40" paint the list in Color.FromArgb(20, 20, 40).
-                DirectCast(wndActive, frmPlaylist).PlaylistBox.BackColor = Color.FromArgb(CType(ColorValues(6), Integer), CType(ColorValues(7), Integer), CType(ColorValues(8), Integer))
-                DirectCast(wndActive, frmPlaylist).PlaylistBox.ForeColor = Color.FromArgb(CType(ColorValues(0), Integer), CType(ColorValues(1), Integer), CType(ColorValues(2), Integer))
+                DirectCast(wndActive, frmPlaylist).lstPlayList.BackColor = Color.FromArgb(CType(ColorValues(6), Integer), CType(ColorValues(7), Integer), CType(ColorValues(8), Integer))
+                DirectCast(wndActive, frmPlaylist).lstPlayList.ForeColor = Color.FromArgb(CType(ColorValues(0), Integer), CType(ColorValues(1), Integer), CType(ColorValues(2), Integer))
 
-                DirectCast(wndActive, frmPlaylist).TopLeftCorner.BackgroundImage = PlaylistBitmaps(0)
-                DirectCast(wndActive, frmPlaylist).TopEdgeLeft.BackgroundImage = PlaylistBitmaps(1)
-                DirectCast(wndActive, frmPlaylist).TitleBar.BackgroundImage = PlaylistBitmaps(2)
+                DirectCast(wndActive, frmPlaylist).pTopLeft.BackgroundImage = PlaylistBitmaps(0)
+                DirectCast(wndActive, frmPlaylist).pTopPart1.BackgroundImage = PlaylistBitmaps(1)
+                DirectCast(wndActive, frmPlaylist).pTitle.BackgroundImage = PlaylistBitmaps(2)
                 ' Both top edge pieces use PlaylistBitmaps(1).
-                DirectCast(wndActive, frmPlaylist).TopEdgeRight.BackgroundImage = PlaylistBitmaps(1)
-                DirectCast(wndActive, frmPlaylist).TopRightCorner.BackgroundImage = PlaylistBitmaps(3)
-                DirectCast(wndActive, frmPlaylist).LeftEdge.BackgroundImage = PlaylistBitmaps(8)
-                DirectCast(wndActive, frmPlaylist).RightEdge.BackgroundImage = PlaylistBitmaps(9)
-                DirectCast(wndActive, frmPlaylist).BottomLeftCorner.BackgroundImage = PlaylistBitmaps(10)
-                DirectCast(wndActive, frmPlaylist).BottomEdge.BackgroundImage = PlaylistBitmaps(11)
-                DirectCast(wndActive, frmPlaylist).BottomRightCorner.BackgroundImage = PlaylistBitmaps(12)
-                DirectCast(wndActive, frmPlaylist).ScrollBar.SetBackImage(PlaylistBitmaps(13))
-                DirectCast(wndActive, frmPlaylist).ScrollBar.BackgroundImage = PlaylistBitmaps(14)
+                DirectCast(wndActive, frmPlaylist).pTopPart2.BackgroundImage = PlaylistBitmaps(1)
+                DirectCast(wndActive, frmPlaylist).pTopRight.BackgroundImage = PlaylistBitmaps(3)
+                DirectCast(wndActive, frmPlaylist).pLeftEdge.BackgroundImage = PlaylistBitmaps(8)
+                DirectCast(wndActive, frmPlaylist).pRightEdge.BackgroundImage = PlaylistBitmaps(9)
+                DirectCast(wndActive, frmPlaylist).pBottomLeft.BackgroundImage = PlaylistBitmaps(10)
+                DirectCast(wndActive, frmPlaylist).pBottomPart.BackgroundImage = PlaylistBitmaps(11)
+                DirectCast(wndActive, frmPlaylist).pBottomRight.BackgroundImage = PlaylistBitmaps(12)
+                DirectCast(wndActive, frmPlaylist).tbSlider.SetBackImage(PlaylistBitmaps(13))
+                DirectCast(wndActive, frmPlaylist).tbSlider.BackgroundImage = PlaylistBitmaps(14)
 
                 ' These buttons copy their background from the corner images, so the corner
                 ' assignments above must come first.
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).TopRightButton1, DirectCast(wndActive, frmPlaylist).TopRightCorner.BackgroundImage, DirectCast(wndActive, frmPlaylist).TopRightCorner)
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).TopRightButton2, DirectCast(wndActive, frmPlaylist).TopRightCorner.BackgroundImage, DirectCast(wndActive, frmPlaylist).TopRightCorner)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).pMinimize, DirectCast(wndActive, frmPlaylist).pTopRight.BackgroundImage, DirectCast(wndActive, frmPlaylist).pTopRight)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).pClose, DirectCast(wndActive, frmPlaylist).pTopRight.BackgroundImage, DirectCast(wndActive, frmPlaylist).pTopRight)
 
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).BottomRightButton2, DirectCast(wndActive, frmPlaylist).BottomRightCorner.BackgroundImage, DirectCast(wndActive, frmPlaylist).BottomRightCorner)
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).BottomRightButton3, DirectCast(wndActive, frmPlaylist).BottomRightCorner.BackgroundImage, DirectCast(wndActive, frmPlaylist).BottomRightCorner)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).pTitleText, DirectCast(wndActive, frmPlaylist).pBottomRight.BackgroundImage, DirectCast(wndActive, frmPlaylist).pBottomRight)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).pTime, DirectCast(wndActive, frmPlaylist).pBottomRight.BackgroundImage, DirectCast(wndActive, frmPlaylist).pBottomRight)
 
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).BottomLeftButton1, DirectCast(wndActive, frmPlaylist).BottomLeftCorner.BackgroundImage, DirectCast(wndActive, frmPlaylist).BottomLeftCorner)
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).BottomLeftButton2, DirectCast(wndActive, frmPlaylist).BottomLeftCorner.BackgroundImage, DirectCast(wndActive, frmPlaylist).BottomLeftCorner)
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).BottomLeftButton3, DirectCast(wndActive, frmPlaylist).BottomLeftCorner.BackgroundImage, DirectCast(wndActive, frmPlaylist).BottomLeftCorner)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).pAdd, DirectCast(wndActive, frmPlaylist).pBottomLeft.BackgroundImage, DirectCast(wndActive, frmPlaylist).pBottomLeft)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).pRemove, DirectCast(wndActive, frmPlaylist).pBottomLeft.BackgroundImage, DirectCast(wndActive, frmPlaylist).pBottomLeft)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).pMisc, DirectCast(wndActive, frmPlaylist).pBottomLeft.BackgroundImage, DirectCast(wndActive, frmPlaylist).pBottomLeft)
 
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).BottomRightButton1, DirectCast(wndActive, frmPlaylist).BottomRightCorner.BackgroundImage, DirectCast(wndActive, frmPlaylist).BottomRightCorner)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmPlaylist).pList, DirectCast(wndActive, frmPlaylist).pBottomRight.BackgroundImage, DirectCast(wndActive, frmPlaylist).pBottomRight)
 
             Case StringResources.GetString(-1397167350)
 
@@ -259,7 +259,7 @@ Module SkinManager
                 If SettingsAccessor.GetSettings.EQEnable = True Then DirectCast(wndActive, frmEQ).PEQEnable.Image = EqBitmaps(0)
 
                 ' The graph colour comes from ColorValues 15-17.
-                Graphix.DrawEQGraph(DirectCast(wndActive, frmEQ).PBGraph, MyProjectHost.vz.xs.cBassMod.wd(), Color.FromArgb(CType(ColorValues(15), Integer), CType(ColorValues(16), Integer), CType(ColorValues(17), Integer)))
+                Graphix.DrawEQGraph(DirectCast(wndActive, frmEQ).PBGraph, My.MyProject.Forms.frmPlayer.cBassMod.GetEQBands(), Color.FromArgb(CType(ColorValues(15), Integer), CType(ColorValues(16), Integer), CType(ColorValues(17), Integer)))
 
             Case StringResources.GetString(-1397177536)
                 ' The title background comes from ColorValues 9-11 and its text colour from 12-14.
@@ -269,13 +269,13 @@ Module SkinManager
                 DirectCast(wndActive, frmVideo).TopLeftCorner.BackgroundImage = VideoBitmaps(0)
                 ' The video grips use the playlist image PlaylistBitmaps(1), so the playlist
                 ' images must be loaded for this window to be complete.
-                DirectCast(wndActive, frmVideo).TopEdgeGrip1.BackgroundImage = PlaylistBitmaps(1)
+                DirectCast(wndActive, frmVideo).pTopSize1.BackgroundImage = PlaylistBitmaps(1)
 
                 DirectCast(wndActive, frmVideo).TitleBar.BackgroundImage = VideoBitmaps(1)
                 DirectCast(wndActive, frmVideo).TopEdgeGrip2.BackgroundImage = PlaylistBitmaps(1)
 
                 DirectCast(wndActive, frmVideo).TopRightCorner.BackgroundImage = VideoBitmaps(2)
-                DirectCast(wndActive, frmVideo).LeftEdge.BackgroundImage = VideoBitmaps(6)
+                DirectCast(wndActive, frmVideo).pLeft.BackgroundImage = VideoBitmaps(6)
                 DirectCast(wndActive, frmVideo).RightEdge.BackgroundImage = VideoBitmaps(7)
                 DirectCast(wndActive, frmVideo).BottomLeftCorner.BackgroundImage = VideoBitmaps(8)
                 DirectCast(wndActive, frmVideo).BottomEdge.BackgroundImage = VideoBitmaps(9)
@@ -285,7 +285,7 @@ Module SkinManager
                 ' assignments must come first.
                 Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmVideo).SystemMenuButton, DirectCast(wndActive, frmVideo).TopLeftCorner.BackgroundImage, DirectCast(wndActive, frmVideo).TopLeftCorner)
                 Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmVideo).CloseButton, DirectCast(wndActive, frmVideo).TopRightCorner.BackgroundImage, DirectCast(wndActive, frmVideo).TopRightCorner)
-                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmVideo).BottomLeftButton, DirectCast(wndActive, frmVideo).BottomLeftCorner.BackgroundImage, DirectCast(wndActive, frmVideo).BottomLeftCorner)
+                Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmVideo).pFull, DirectCast(wndActive, frmVideo).BottomLeftCorner.BackgroundImage, DirectCast(wndActive, frmVideo).BottomLeftCorner)
                 Graphix.SetPBBackgroundImage(DirectCast(wndActive, frmVideo).ScreenButton, DirectCast(wndActive, frmVideo).BottomLeftCorner.BackgroundImage, DirectCast(wndActive, frmVideo).BottomLeftCorner)
         End Select
 
@@ -316,10 +316,10 @@ Module SkinManager
                 DirectCast(wndActive, frmPlayer).TitleDisplay.Size = New System.Drawing.Size(CType(PlayerLayout(8), Integer), CType(PlayerLayout(9), Integer))
                 DirectCast(wndActive, frmPlayer).BitRateDisplay.Location = New Point(CType(PlayerLayout(10), Integer), CType(PlayerLayout(11), Integer))
                 DirectCast(wndActive, frmPlayer).BitRateDisplay.Size = New System.Drawing.Size(CType(PlayerLayout(12), Integer), CType(PlayerLayout(13), Integer))
-                DirectCast(wndActive, frmPlayer).SampleRateDisplay.Location = New Point(CType(PlayerLayout(14), Integer), CType(PlayerLayout(15), Integer))
-                DirectCast(wndActive, frmPlayer).SampleRateDisplay.Size = New System.Drawing.Size(CType(PlayerLayout(16), Integer), CType(PlayerLayout(17), Integer))
-                DirectCast(wndActive, frmPlayer).SpectrumDisplay.Location = New Point(CType(PlayerLayout(18), Integer), CType(PlayerLayout(19), Integer))
-                DirectCast(wndActive, frmPlayer).SpectrumDisplay.Size = New System.Drawing.Size(CType(PlayerLayout(20), Integer), CType(PlayerLayout(21), Integer))
+                DirectCast(wndActive, frmPlayer).pSample.Location = New Point(CType(PlayerLayout(14), Integer), CType(PlayerLayout(15), Integer))
+                DirectCast(wndActive, frmPlayer).pSample.Size = New System.Drawing.Size(CType(PlayerLayout(16), Integer), CType(PlayerLayout(17), Integer))
+                DirectCast(wndActive, frmPlayer).PBSpec.Location = New Point(CType(PlayerLayout(18), Integer), CType(PlayerLayout(19), Integer))
+                DirectCast(wndActive, frmPlayer).PBSpec.Size = New System.Drawing.Size(CType(PlayerLayout(20), Integer), CType(PlayerLayout(21), Integer))
                 DirectCast(wndActive, frmPlayer).VolumeBar.Location = New Point(CType(PlayerLayout(22), Integer), CType(PlayerLayout(23), Integer))
                 DirectCast(wndActive, frmPlayer).VolumeBar.Size = New System.Drawing.Size(CType(PlayerLayout(24), Integer), CType(PlayerLayout(25), Integer))
                 DirectCast(wndActive, frmPlayer).VolumeBar.SetThumbSize(New System.Drawing.Size(CType(PlayerLayout(26), Integer), CType(PlayerLayout(27), Integer)))
@@ -333,16 +333,16 @@ Module SkinManager
                 DirectCast(wndActive, frmPlayer).EqualizerButton.Size = New System.Drawing.Size(CType(PlayerLayout(42), Integer), CType(PlayerLayout(43), Integer))
                 DirectCast(wndActive, frmPlayer).PlaylistButton.Location = New Point(CType(PlayerLayout(44), Integer), CType(PlayerLayout(45), Integer))
                 DirectCast(wndActive, frmPlayer).PlaylistButton.Size = New System.Drawing.Size(CType(PlayerLayout(46), Integer), CType(PlayerLayout(47), Integer))
-                DirectCast(wndActive, frmPlayer).PreviousButton.Location = New Point(CType(PlayerLayout(48), Integer), CType(PlayerLayout(49), Integer))
-                DirectCast(wndActive, frmPlayer).PreviousButton.Size = New System.Drawing.Size(CType(PlayerLayout(50), Integer), CType(PlayerLayout(51), Integer))
-                DirectCast(wndActive, frmPlayer).PlayButton.Location = New Point(CType(PlayerLayout(52), Integer), CType(PlayerLayout(53), Integer))
-                DirectCast(wndActive, frmPlayer).PlayButton.Size = New System.Drawing.Size(CType(PlayerLayout(54), Integer), CType(PlayerLayout(55), Integer))
+                DirectCast(wndActive, frmPlayer).pPrev.Location = New Point(CType(PlayerLayout(48), Integer), CType(PlayerLayout(49), Integer))
+                DirectCast(wndActive, frmPlayer).pPrev.Size = New System.Drawing.Size(CType(PlayerLayout(50), Integer), CType(PlayerLayout(51), Integer))
+                DirectCast(wndActive, frmPlayer).pPlay.Location = New Point(CType(PlayerLayout(52), Integer), CType(PlayerLayout(53), Integer))
+                DirectCast(wndActive, frmPlayer).pPlay.Size = New System.Drawing.Size(CType(PlayerLayout(54), Integer), CType(PlayerLayout(55), Integer))
                 DirectCast(wndActive, frmPlayer).PauseButton.Location = New Point(CType(PlayerLayout(56), Integer), CType(PlayerLayout(57), Integer))
                 DirectCast(wndActive, frmPlayer).PauseButton.Size = New System.Drawing.Size(CType(PlayerLayout(58), Integer), CType(PlayerLayout(59), Integer))
                 DirectCast(wndActive, frmPlayer).StopButton.Location = New Point(CType(PlayerLayout(60), Integer), CType(PlayerLayout(61), Integer))
                 DirectCast(wndActive, frmPlayer).StopButton.Size = New System.Drawing.Size(CType(PlayerLayout(62), Integer), CType(PlayerLayout(63), Integer))
-                DirectCast(wndActive, frmPlayer).NextButton.Location = New Point(CType(PlayerLayout(64), Integer), CType(PlayerLayout(65), Integer))
-                DirectCast(wndActive, frmPlayer).NextButton.Size = New System.Drawing.Size(CType(PlayerLayout(66), Integer), CType(PlayerLayout(67), Integer))
+                DirectCast(wndActive, frmPlayer).pNext.Location = New Point(CType(PlayerLayout(64), Integer), CType(PlayerLayout(65), Integer))
+                DirectCast(wndActive, frmPlayer).pNext.Size = New System.Drawing.Size(CType(PlayerLayout(66), Integer), CType(PlayerLayout(67), Integer))
                 DirectCast(wndActive, frmPlayer).EjectButton.Location = New Point(CType(PlayerLayout(68), Integer), CType(PlayerLayout(69), Integer))
                 DirectCast(wndActive, frmPlayer).EjectButton.Size = New System.Drawing.Size(CType(PlayerLayout(70), Integer), CType(PlayerLayout(71), Integer))
                 DirectCast(wndActive, frmPlayer).ShuffleButton.Location = New Point(CType(PlayerLayout(72), Integer), CType(PlayerLayout(73), Integer))
@@ -355,8 +355,8 @@ Module SkinManager
                 DirectCast(wndActive, frmPlayer).MinimizeButton.Size = New System.Drawing.Size(CType(PlayerLayout(86), Integer), CType(PlayerLayout(87), Integer))
                 DirectCast(wndActive, frmPlayer).CloseButton.Location = New Point(CType(PlayerLayout(88), Integer), CType(PlayerLayout(89), Integer))
                 DirectCast(wndActive, frmPlayer).CloseButton.Size = New System.Drawing.Size(CType(PlayerLayout(90), Integer), CType(PlayerLayout(91), Integer))
-                DirectCast(wndActive, frmPlayer).MonoIndicator.Location = New Point(CType(PlayerLayout(92), Integer), CType(PlayerLayout(93), Integer))
-                DirectCast(wndActive, frmPlayer).MonoIndicator.Size = New System.Drawing.Size(CType(PlayerLayout(94), Integer), CType(PlayerLayout(95), Integer))
+                DirectCast(wndActive, frmPlayer).pMono.Location = New Point(CType(PlayerLayout(92), Integer), CType(PlayerLayout(93), Integer))
+                DirectCast(wndActive, frmPlayer).pMono.Size = New System.Drawing.Size(CType(PlayerLayout(94), Integer), CType(PlayerLayout(95), Integer))
                 DirectCast(wndActive, frmPlayer).TitlePanel.Location = New Point(CType(PlayerLayout(96), Integer), CType(PlayerLayout(97), Integer))
                 DirectCast(wndActive, frmPlayer).TitlePanel.Size = New System.Drawing.Size(CType(PlayerLayout(98), Integer), CType(PlayerLayout(99), Integer))
                 DirectCast(wndActive, frmPlayer).StereoIndicator.Location = New Point(CType(PlayerLayout(100), Integer), CType(PlayerLayout(101), Integer))
@@ -364,48 +364,48 @@ Module SkinManager
 
             Case StringResources.GetString(-1397162480)
 
-                DirectCast(wndActive, frmPlaylist).TopLeftCorner.Location = New Point(CType(PlaylistLayout(0), Integer), CType(PlaylistLayout(1), Integer))
-                DirectCast(wndActive, frmPlaylist).TopLeftCorner.Size = New System.Drawing.Size(CType(PlaylistLayout(2), Integer), CType(PlaylistLayout(3), Integer))
-                DirectCast(wndActive, frmPlaylist).TopEdgeLeft.Location = New Point(CType(PlaylistLayout(4), Integer), CType(PlaylistLayout(5), Integer))
-                DirectCast(wndActive, frmPlaylist).TopEdgeLeft.Size = New System.Drawing.Size(CType(PlaylistLayout(6), Integer), CType(PlaylistLayout(7), Integer))
-                DirectCast(wndActive, frmPlaylist).TitleBar.Location = New Point(CType(PlaylistLayout(8), Integer), CType(PlaylistLayout(9), Integer))
-                DirectCast(wndActive, frmPlaylist).TitleBar.Size = New System.Drawing.Size(CType(PlaylistLayout(10), Integer), CType(PlaylistLayout(11), Integer))
-                DirectCast(wndActive, frmPlaylist).TopEdgeRight.Location = New Point(CType(PlaylistLayout(12), Integer), CType(PlaylistLayout(13), Integer))
-                DirectCast(wndActive, frmPlaylist).TopEdgeRight.Size = New System.Drawing.Size(CType(PlaylistLayout(14), Integer), CType(PlaylistLayout(15), Integer))
-                DirectCast(wndActive, frmPlaylist).TopRightCorner.Location = New Point(CType(PlaylistLayout(16), Integer), CType(PlaylistLayout(17), Integer))
-                DirectCast(wndActive, frmPlaylist).TopRightCorner.Size = New System.Drawing.Size(CType(PlaylistLayout(18), Integer), CType(PlaylistLayout(19), Integer))
-                DirectCast(wndActive, frmPlaylist).LeftEdge.Location = New Point(CType(PlaylistLayout(20), Integer), CType(PlaylistLayout(21), Integer))
-                DirectCast(wndActive, frmPlaylist).LeftEdge.Size = New System.Drawing.Size(CType(PlaylistLayout(22), Integer), CType(PlaylistLayout(23), Integer))
-                DirectCast(wndActive, frmPlaylist).RightEdge.Location = New Point(CType(PlaylistLayout(24), Integer), CType(PlaylistLayout(25), Integer))
-                DirectCast(wndActive, frmPlaylist).RightEdge.Size = New System.Drawing.Size(CType(PlaylistLayout(26), Integer), CType(PlaylistLayout(27), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomLeftCorner.Location = New Point(CType(PlaylistLayout(28), Integer), CType(PlaylistLayout(29), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomLeftCorner.Size = New System.Drawing.Size(CType(PlaylistLayout(30), Integer), CType(PlaylistLayout(31), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomEdge.Location = New Point(CType(PlaylistLayout(32), Integer), CType(PlaylistLayout(33), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomEdge.Size = New System.Drawing.Size(CType(PlaylistLayout(34), Integer), CType(PlaylistLayout(35), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomRightCorner.Location = New Point(CType(PlaylistLayout(36), Integer), CType(PlaylistLayout(37), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomRightCorner.Size = New System.Drawing.Size(CType(PlaylistLayout(38), Integer), CType(PlaylistLayout(39), Integer))
+                DirectCast(wndActive, frmPlaylist).pTopLeft.Location = New Point(CType(PlaylistLayout(0), Integer), CType(PlaylistLayout(1), Integer))
+                DirectCast(wndActive, frmPlaylist).pTopLeft.Size = New System.Drawing.Size(CType(PlaylistLayout(2), Integer), CType(PlaylistLayout(3), Integer))
+                DirectCast(wndActive, frmPlaylist).pTopPart1.Location = New Point(CType(PlaylistLayout(4), Integer), CType(PlaylistLayout(5), Integer))
+                DirectCast(wndActive, frmPlaylist).pTopPart1.Size = New System.Drawing.Size(CType(PlaylistLayout(6), Integer), CType(PlaylistLayout(7), Integer))
+                DirectCast(wndActive, frmPlaylist).pTitle.Location = New Point(CType(PlaylistLayout(8), Integer), CType(PlaylistLayout(9), Integer))
+                DirectCast(wndActive, frmPlaylist).pTitle.Size = New System.Drawing.Size(CType(PlaylistLayout(10), Integer), CType(PlaylistLayout(11), Integer))
+                DirectCast(wndActive, frmPlaylist).pTopPart2.Location = New Point(CType(PlaylistLayout(12), Integer), CType(PlaylistLayout(13), Integer))
+                DirectCast(wndActive, frmPlaylist).pTopPart2.Size = New System.Drawing.Size(CType(PlaylistLayout(14), Integer), CType(PlaylistLayout(15), Integer))
+                DirectCast(wndActive, frmPlaylist).pTopRight.Location = New Point(CType(PlaylistLayout(16), Integer), CType(PlaylistLayout(17), Integer))
+                DirectCast(wndActive, frmPlaylist).pTopRight.Size = New System.Drawing.Size(CType(PlaylistLayout(18), Integer), CType(PlaylistLayout(19), Integer))
+                DirectCast(wndActive, frmPlaylist).pLeftEdge.Location = New Point(CType(PlaylistLayout(20), Integer), CType(PlaylistLayout(21), Integer))
+                DirectCast(wndActive, frmPlaylist).pLeftEdge.Size = New System.Drawing.Size(CType(PlaylistLayout(22), Integer), CType(PlaylistLayout(23), Integer))
+                DirectCast(wndActive, frmPlaylist).pRightEdge.Location = New Point(CType(PlaylistLayout(24), Integer), CType(PlaylistLayout(25), Integer))
+                DirectCast(wndActive, frmPlaylist).pRightEdge.Size = New System.Drawing.Size(CType(PlaylistLayout(26), Integer), CType(PlaylistLayout(27), Integer))
+                DirectCast(wndActive, frmPlaylist).pBottomLeft.Location = New Point(CType(PlaylistLayout(28), Integer), CType(PlaylistLayout(29), Integer))
+                DirectCast(wndActive, frmPlaylist).pBottomLeft.Size = New System.Drawing.Size(CType(PlaylistLayout(30), Integer), CType(PlaylistLayout(31), Integer))
+                DirectCast(wndActive, frmPlaylist).pBottomPart.Location = New Point(CType(PlaylistLayout(32), Integer), CType(PlaylistLayout(33), Integer))
+                DirectCast(wndActive, frmPlaylist).pBottomPart.Size = New System.Drawing.Size(CType(PlaylistLayout(34), Integer), CType(PlaylistLayout(35), Integer))
+                DirectCast(wndActive, frmPlaylist).pBottomRight.Location = New Point(CType(PlaylistLayout(36), Integer), CType(PlaylistLayout(37), Integer))
+                DirectCast(wndActive, frmPlaylist).pBottomRight.Size = New System.Drawing.Size(CType(PlaylistLayout(38), Integer), CType(PlaylistLayout(39), Integer))
                 ' Entries subtracted from wnd.Width or wnd.Height are distances from the right or
                 ' bottom edge, taken from the form's size at the time of the call. For example, a
                 ' width of 275 with an entry of 20 puts the control at x = 255.
-                DirectCast(wndActive, frmPlaylist).ScrollBar.Location = New Point(wnd.Width - CType(PlaylistLayout(40), Integer), CType(PlaylistLayout(41), Integer))
-                DirectCast(wndActive, frmPlaylist).ScrollBar.Size = New System.Drawing.Size(CType(PlaylistLayout(42), Integer), CType(PlaylistLayout(43), Integer))
-                DirectCast(wndActive, frmPlaylist).ScrollBar.SetThumbSize(New System.Drawing.Size(CType(PlaylistLayout(44), Integer), CType(PlaylistLayout(45), Integer)))
-                DirectCast(wndActive, frmPlaylist).TopRightButton1.Location = New Point(wnd.Width - CType(PlaylistLayout(46), Integer), CType(PlaylistLayout(47), Integer))
-                DirectCast(wndActive, frmPlaylist).TopRightButton1.Size = New System.Drawing.Size(CType(PlaylistLayout(48), Integer), CType(PlaylistLayout(49), Integer))
-                DirectCast(wndActive, frmPlaylist).TopRightButton2.Location = New Point(wnd.Width - CType(PlaylistLayout(50), Integer), CType(PlaylistLayout(51), Integer))
-                DirectCast(wndActive, frmPlaylist).TopRightButton2.Size = New System.Drawing.Size(CType(PlaylistLayout(52), Integer), CType(PlaylistLayout(53), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomLeftButton1.Location = New Point(CType(PlaylistLayout(54), Integer), wnd.Height - CType(PlaylistLayout(55), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomLeftButton1.Size = New System.Drawing.Size(CType(PlaylistLayout(56), Integer), CType(PlaylistLayout(57), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomLeftButton2.Location = New Point(CType(PlaylistLayout(58), Integer), wnd.Height - CType(PlaylistLayout(59), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomLeftButton2.Size = New System.Drawing.Size(CType(PlaylistLayout(60), Integer), CType(PlaylistLayout(61), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomLeftButton3.Location = New Point(CType(PlaylistLayout(62), Integer), wnd.Height - CType(PlaylistLayout(63), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomLeftButton3.Size = New System.Drawing.Size(CType(PlaylistLayout(64), Integer), CType(PlaylistLayout(65), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomRightButton1.Location = New Point(wnd.Width - CType(PlaylistLayout(66), Integer), wnd.Height - CType(PlaylistLayout(67), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomRightButton1.Size = New System.Drawing.Size(CType(PlaylistLayout(68), Integer), CType(PlaylistLayout(69), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomRightButton2.Location = New Point(wnd.Width - CType(PlaylistLayout(70), Integer), wnd.Height - CType(PlaylistLayout(71), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomRightButton2.Size = New System.Drawing.Size(CType(PlaylistLayout(72), Integer), CType(PlaylistLayout(73), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomRightButton3.Location = New Point(wnd.Width - CType(PlaylistLayout(74), Integer), wnd.Height - CType(PlaylistLayout(75), Integer))
-                DirectCast(wndActive, frmPlaylist).BottomRightButton3.Size = New System.Drawing.Size(CType(PlaylistLayout(76), Integer), CType(PlaylistLayout(77), Integer))
+                DirectCast(wndActive, frmPlaylist).tbSlider.Location = New Point(wnd.Width - CType(PlaylistLayout(40), Integer), CType(PlaylistLayout(41), Integer))
+                DirectCast(wndActive, frmPlaylist).tbSlider.Size = New System.Drawing.Size(CType(PlaylistLayout(42), Integer), CType(PlaylistLayout(43), Integer))
+                DirectCast(wndActive, frmPlaylist).tbSlider.SetThumbSize(New System.Drawing.Size(CType(PlaylistLayout(44), Integer), CType(PlaylistLayout(45), Integer)))
+                DirectCast(wndActive, frmPlaylist).pMinimize.Location = New Point(wnd.Width - CType(PlaylistLayout(46), Integer), CType(PlaylistLayout(47), Integer))
+                DirectCast(wndActive, frmPlaylist).pMinimize.Size = New System.Drawing.Size(CType(PlaylistLayout(48), Integer), CType(PlaylistLayout(49), Integer))
+                DirectCast(wndActive, frmPlaylist).pClose.Location = New Point(wnd.Width - CType(PlaylistLayout(50), Integer), CType(PlaylistLayout(51), Integer))
+                DirectCast(wndActive, frmPlaylist).pClose.Size = New System.Drawing.Size(CType(PlaylistLayout(52), Integer), CType(PlaylistLayout(53), Integer))
+                DirectCast(wndActive, frmPlaylist).pAdd.Location = New Point(CType(PlaylistLayout(54), Integer), wnd.Height - CType(PlaylistLayout(55), Integer))
+                DirectCast(wndActive, frmPlaylist).pAdd.Size = New System.Drawing.Size(CType(PlaylistLayout(56), Integer), CType(PlaylistLayout(57), Integer))
+                DirectCast(wndActive, frmPlaylist).pRemove.Location = New Point(CType(PlaylistLayout(58), Integer), wnd.Height - CType(PlaylistLayout(59), Integer))
+                DirectCast(wndActive, frmPlaylist).pRemove.Size = New System.Drawing.Size(CType(PlaylistLayout(60), Integer), CType(PlaylistLayout(61), Integer))
+                DirectCast(wndActive, frmPlaylist).pMisc.Location = New Point(CType(PlaylistLayout(62), Integer), wnd.Height - CType(PlaylistLayout(63), Integer))
+                DirectCast(wndActive, frmPlaylist).pMisc.Size = New System.Drawing.Size(CType(PlaylistLayout(64), Integer), CType(PlaylistLayout(65), Integer))
+                DirectCast(wndActive, frmPlaylist).pList.Location = New Point(wnd.Width - CType(PlaylistLayout(66), Integer), wnd.Height - CType(PlaylistLayout(67), Integer))
+                DirectCast(wndActive, frmPlaylist).pList.Size = New System.Drawing.Size(CType(PlaylistLayout(68), Integer), CType(PlaylistLayout(69), Integer))
+                DirectCast(wndActive, frmPlaylist).pTitleText.Location = New Point(wnd.Width - CType(PlaylistLayout(70), Integer), wnd.Height - CType(PlaylistLayout(71), Integer))
+                DirectCast(wndActive, frmPlaylist).pTitleText.Size = New System.Drawing.Size(CType(PlaylistLayout(72), Integer), CType(PlaylistLayout(73), Integer))
+                DirectCast(wndActive, frmPlaylist).pTime.Location = New Point(wnd.Width - CType(PlaylistLayout(74), Integer), wnd.Height - CType(PlaylistLayout(75), Integer))
+                DirectCast(wndActive, frmPlaylist).pTime.Size = New System.Drawing.Size(CType(PlaylistLayout(76), Integer), CType(PlaylistLayout(77), Integer))
 
             Case StringResources.GetString(-1397167350)
 
@@ -464,8 +464,8 @@ Module SkinManager
                 DirectCast(wndActive, frmEQ).PClose.Location = New Point(CType(EqLayout(76), Integer), CType(EqLayout(77), Integer))
                 DirectCast(wndActive, frmEQ).PClose.Size = New System.Drawing.Size(CType(EqLayout(78), Integer), CType(EqLayout(79), Integer))
 
-                DirectCast(wndActive, frmEQ).PnlScrollBar.Location = New Point(CType(EqLayout(80), Integer), CType(EqLayout(81), Integer))
-                DirectCast(wndActive, frmEQ).PnlScrollBar.Size = New System.Drawing.Size(CType(EqLayout(82), Integer), CType(EqLayout(83), Integer))
+                DirectCast(wndActive, frmEQ).PnlTitle.Location = New Point(CType(EqLayout(80), Integer), CType(EqLayout(81), Integer))
+                DirectCast(wndActive, frmEQ).PnlTitle.Size = New System.Drawing.Size(CType(EqLayout(82), Integer), CType(EqLayout(83), Integer))
 
                 'Graph
                 DirectCast(wndActive, frmEQ).PBGraph.Location = New Point(CType(EqLayout(84), Integer), CType(EqLayout(85), Integer))
@@ -476,8 +476,8 @@ Module SkinManager
                 DirectCast(wndActive, frmVideo).TopLeftCorner.Location = New Point(CType(VideoLayout(0), Integer), CType(VideoLayout(1), Integer))
                 DirectCast(wndActive, frmVideo).TopLeftCorner.Size = New System.Drawing.Size(CType(VideoLayout(2), Integer), CType(VideoLayout(3), Integer))
 
-                DirectCast(wndActive, frmVideo).TopEdgeGrip1.Location = New Point(CType(VideoLayout(4), Integer), CType(VideoLayout(5), Integer))
-                DirectCast(wndActive, frmVideo).TopEdgeGrip1.Size = New System.Drawing.Size(CType(VideoLayout(6), Integer), CType(VideoLayout(7), Integer))
+                DirectCast(wndActive, frmVideo).pTopSize1.Location = New Point(CType(VideoLayout(4), Integer), CType(VideoLayout(5), Integer))
+                DirectCast(wndActive, frmVideo).pTopSize1.Size = New System.Drawing.Size(CType(VideoLayout(6), Integer), CType(VideoLayout(7), Integer))
 
                 'Title
                 DirectCast(wndActive, frmVideo).TitleBar.Location = New Point(CType(VideoLayout(8), Integer), CType(VideoLayout(9), Integer))
@@ -487,8 +487,8 @@ Module SkinManager
 
                 DirectCast(wndActive, frmVideo).TopRightCorner.Location = New Point(CType(VideoLayout(16), Integer), CType(VideoLayout(17), Integer))
                 DirectCast(wndActive, frmVideo).TopRightCorner.Size = New System.Drawing.Size(CType(VideoLayout(18), Integer), CType(VideoLayout(19), Integer))
-                DirectCast(wndActive, frmVideo).LeftEdge.Location = New Point(CType(VideoLayout(20), Integer), CType(VideoLayout(21), Integer))
-                DirectCast(wndActive, frmVideo).LeftEdge.Size = New System.Drawing.Size(CType(VideoLayout(22), Integer), CType(VideoLayout(23), Integer))
+                DirectCast(wndActive, frmVideo).pLeft.Location = New Point(CType(VideoLayout(20), Integer), CType(VideoLayout(21), Integer))
+                DirectCast(wndActive, frmVideo).pLeft.Size = New System.Drawing.Size(CType(VideoLayout(22), Integer), CType(VideoLayout(23), Integer))
                 DirectCast(wndActive, frmVideo).RightEdge.Location = New Point(CType(VideoLayout(24), Integer), CType(VideoLayout(25), Integer))
                 DirectCast(wndActive, frmVideo).RightEdge.Size = New System.Drawing.Size(CType(VideoLayout(26), Integer), CType(VideoLayout(27), Integer))
                 DirectCast(wndActive, frmVideo).BottomLeftCorner.Location = New Point(CType(VideoLayout(28), Integer), CType(VideoLayout(29), Integer))
@@ -500,8 +500,8 @@ Module SkinManager
 
                 ' Bottom-anchored: y is the form height minus the entry, for example 300 - 20 =
                 ' 280.
-                DirectCast(wndActive, frmVideo).BottomLeftButton.Location = New Point(CType(VideoLayout(40), Integer), wnd.Height - CType(VideoLayout(41), Integer))
-                DirectCast(wndActive, frmVideo).BottomLeftButton.Size = New System.Drawing.Size(CType(VideoLayout(42), Integer), CType(VideoLayout(43), Integer))
+                DirectCast(wndActive, frmVideo).pFull.Location = New Point(CType(VideoLayout(40), Integer), wnd.Height - CType(VideoLayout(41), Integer))
+                DirectCast(wndActive, frmVideo).pFull.Size = New System.Drawing.Size(CType(VideoLayout(42), Integer), CType(VideoLayout(43), Integer))
 
                 DirectCast(wndActive, frmVideo).ScreenButton.Location = New Point(CType(VideoLayout(44), Integer), wnd.Height - CType(VideoLayout(45), Integer))
                 DirectCast(wndActive, frmVideo).ScreenButton.Size = New System.Drawing.Size(CType(VideoLayout(46), Integer), CType(VideoLayout(47), Integer))

@@ -24,6 +24,14 @@ Public NotInheritable Class SliderControl
     Public Delegate Sub ValueReleasedHandler(ByVal sender As Object, ByVal e As MouseEventArgs)
 
     Public Delegate Sub ValueChangedHandler(ByVal sender As Object, ByVal e As EventArgs)
+
+    Public Sub AddValueReleased(ByVal Handler As ValueReleasedHandler)
+        AddHandler ValueReleased, Handler
+    End Sub
+
+    Public Sub AddValueChanged(ByVal Handler As ValueChangedHandler)
+        AddHandler ValueChanged, Handler
+    End Sub
 #End Region
 
 #Region "Private Variables"
@@ -43,7 +51,7 @@ Public NotInheritable Class SliderControl
     ''' Holds the thumb path according to the slider's state.
     ''' </summary>
     ''' <remarks></remarks>
-    Private SliderPath As GraphicsPath
+    Private SliderPath As New GraphicsPath
 
     ''' <summary>
     ''' Holds the half thumb size plus margin.
@@ -79,7 +87,7 @@ Public NotInheritable Class SliderControl
     ''' Holds the format which used for drawing Value info text.
     ''' </summary>
     ''' <remarks></remarks>
-    Private TextFont As StringFormat
+    Private TextFont As New StringFormat
 
     ''' <summary>
     ''' Holds the current Slider value.
@@ -136,7 +144,7 @@ Public NotInheritable Class SliderControl
 #End Region
 
 #Region "Slider Event Handlers"
-    Private Sub SliderControl_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SliderControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         On Error Resume Next
         TextFont.Alignment = StringAlignment.Center
         TextFont.LineAlignment = StringAlignment.Center
@@ -437,7 +445,7 @@ Public NotInheritable Class SliderControl
         CalcPath()
     End Sub
 
-    Private Sub SliderControl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub SliderControl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         On Error Resume Next
         CurrentState = DragState.Down
         ' IsHover is fixed at press time, so a drag moves the thumb only when the press began on
@@ -445,7 +453,7 @@ Public NotInheritable Class SliderControl
         IsHover = SliderPath.IsVisible(e.X, e.Y)
     End Sub
 
-    Private Sub SliderControl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub SliderControl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         On Error Resume Next
         ' Hover is re-tested only while no button is down, which keeps a drag going after the
         ' pointer slips off the thumb.
@@ -473,7 +481,7 @@ Public NotInheritable Class SliderControl
         Update()
     End Sub
 
-    Private Sub SliderControl_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub SliderControl_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         On Error Resume Next
         CurrentState = DragState.Up
         ' Raised on every release over the control, whether or not the thumb moved.
@@ -481,7 +489,7 @@ Public NotInheritable Class SliderControl
         Invalidate()
     End Sub
 
-    Private Sub SliderControl_Move(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SliderControl_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         On Error Resume Next
         CalcSliderRect()
         Refresh()

@@ -24,7 +24,7 @@ Public Class frmEQ
                     HelpMenuHelper.ShowHelpTopic(Me, 1)
                 Case Keys.O + Keys.Control
                     ' The open dialog is shown owned by the main form, and only when it is hidden.
-                    If MyProjectHost.Forms.FileOpenForm.Visible = False Then MyProjectHost.Forms.FileOpenForm.Show(MyProjectHost.Forms.MainForm)
+                    If My.MyProject.Forms.frmOptions.Visible = False Then My.MyProject.Forms.frmOptions.Show(My.MyProject.Forms.frmPlayer)
                 Case Keys.F4 + Keys.Alt
                     Application.Exit()
                     ' Returns False here without calling the base handler.
@@ -51,7 +51,7 @@ Public Class frmEQ
             ' bCloseOnce limits EQSwitch(True) to one call per load, even if FormClosing fires
             ' more than once. frmEQ_Load resets it.
             If Me.bCloseOnce = False Then
-                MyProjectHost.Forms.MainForm.EQSwitch(True)
+                My.MyProject.Forms.frmPlayer.EQSwitch(True)
                 Me.bCloseOnce = True
             End If
 
@@ -74,16 +74,16 @@ Public Class frmEQ
         SkinManager.ApplySkinToForm(Me)
 
         Me.TbReverb.SetValue(SettingsAccessor.GetSettings().EQReverb)
-        Me.Tb80.SetValue(SettingsAccessor.GetSettings().EQ80)
-        Me.Tb170.SetValue(SettingsAccessor.GetSettings().EQ170)
-        Me.Tb310.SetValue(SettingsAccessor.GetSettings().EQ310)
-        Me.Tb600.SetValue(SettingsAccessor.GetSettings().EQ600)
-        Me.Tb1K.SetValue(SettingsAccessor.GetSettings().EQ1K)
-        Me.Tb3K.SetValue(SettingsAccessor.GetSettings().EQ3K)
-        Me.Tb6K.SetValue(SettingsAccessor.GetSettings().EQ6K)
-        Me.Tb12K.SetValue(SettingsAccessor.GetSettings().EQ12K)
-        Me.Tb14K.SetValue(SettingsAccessor.GetSettings().EQ14K)
-        Me.Tb16K.SetValue(SettingsAccessor.GetSettings().EQ16K)
+        Me.Tb80.SetValue(SettingsAccessor.GetSettings().EqualizerBand80Hz)
+        Me.Tb170.SetValue(SettingsAccessor.GetSettings().EqualizerBand170Hz)
+        Me.Tb310.SetValue(SettingsAccessor.GetSettings().EqualizerBand310Hz)
+        Me.Tb600.SetValue(SettingsAccessor.GetSettings().EqualizerBand600Hz)
+        Me.Tb1K.SetValue(SettingsAccessor.GetSettings().EqualizerBand1kHz)
+        Me.Tb3K.SetValue(SettingsAccessor.GetSettings().EqualizerBand3kHz)
+        Me.Tb6K.SetValue(SettingsAccessor.GetSettings().EqualizerBand6kHz)
+        Me.Tb12K.SetValue(SettingsAccessor.GetSettings().EqualizerBand12kHz)
+        Me.Tb14K.SetValue(SettingsAccessor.GetSettings().EqualizerBand14kHz)
+        Me.Tb16K.SetValue(SettingsAccessor.GetSettings().EqualizerBand16kHz)
 
         ' EqBitmaps(0) marks the switch as on. No image marks it as off.
         If SettingsAccessor.GetSettings().EQEnable Then
@@ -169,12 +169,12 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim frm As frmPresets = MyProjectHost.Forms.PresetsForm
+        Dim frm As frmPresets = My.MyProject.Forms.frmPresets
 
         ' Show is called only while the presets form is hidden. It is owned by the main form, like
         ' the open dialog.
         If frm.Visible = False Then
-            frm.Show(MyProjectHost.Forms.MainForm)
+            frm.Show(My.MyProject.Forms.frmPlayer)
         End If
         frm = Nothing
 
@@ -201,9 +201,9 @@ Public Class frmEQ
         On Error Resume Next
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            ' Double click resets reverb to 0, which sends -20 to the engine.
+            ' Double click resets reverb to 0, which sends 20 to the engine.
             Me.TbReverb.SetValue(0)
-            MyProjectHost.Forms.MainForm.cBassMod.SetEQBand(-1, CInt((Me.TbReverb.GetValue() - 20).ToString.Replace("â€““", Nothing)))
+            My.MyProject.Forms.frmPlayer.cBassMod.SetEQBand(-1, CInt((Me.TbReverb.GetValue() - 20).ToString.Replace("-", Nothing)))
         End If
         SettingsAccessor.GetSettings().EQReverb = Me.TbReverb.GetValue()
         SettingsAccessor.GetSettings().Save()
@@ -227,10 +227,10 @@ Public Class frmEQ
         On Error Resume Next
 
         If SettingsAccessor.GetSettings().EQEnable Then
-            Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
-            ' The reverb slider runs 0 to 20, so value minus 20 gives -20 at 0 and 0 at 20. This
-            ' only updates the engine. Saving happens on release.
-            BM.SetEQBand(-1, CInt((Me.TbReverb.GetValue() - 20).ToString.Replace("â€““", Nothing)))
+            Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            ' The reverb slider runs 0 to 20, and its distance from 20 gives 20 at 0 and 0 at 20.
+            ' This only updates the engine. Saving happens on release.
+            BM.SetEQBand(-1, CInt((Me.TbReverb.GetValue() - 20).ToString.Replace("-", Nothing)))
         End If
 
     End Sub
@@ -243,11 +243,11 @@ Public Class frmEQ
             ' Double click resets the band to 12, which is 0 dB. The value is saved at once
             ' because no release event follows.
             Me.Tb80.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(0, Me.Tb80.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ80 = Me.Tb80.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand80Hz = Me.Tb80.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -257,7 +257,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ80 = Me.Tb80.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand80Hz = Me.Tb80.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -271,7 +271,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             ' The slider runs 0 to 24 with 12 in the middle, so the gain is value minus 12. For
@@ -292,11 +292,11 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb170.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(1, Me.Tb170.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ170 = Me.Tb170.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand170Hz = Me.Tb170.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -306,7 +306,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ170 = Me.Tb170.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand170Hz = Me.Tb170.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -315,7 +315,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(1, Me.Tb170.GetValue() - 12)
@@ -332,11 +332,11 @@ Public Class frmEQ
 
         If SettingsAccessor.GetSettings().EQEnable Then
             Me.Tb310.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(2, Me.Tb310.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ310 = Me.Tb310.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand310Hz = Me.Tb310.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -346,7 +346,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ310 = Me.Tb310.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand310Hz = Me.Tb310.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -355,7 +355,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(2, Me.Tb310.GetValue() - 12)
@@ -372,11 +372,11 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb600.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(3, Me.Tb600.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ600 = Me.Tb600.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand600Hz = Me.Tb600.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -386,7 +386,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ600 = Me.Tb600.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand600Hz = Me.Tb600.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -395,7 +395,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(3, Me.Tb600.GetValue() - 12)
@@ -412,11 +412,11 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb1K.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(4, Me.Tb1K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ1K = Me.Tb1K.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand1kHz = Me.Tb1K.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -426,7 +426,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ1K = Me.Tb1K.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand1kHz = Me.Tb1K.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -435,7 +435,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(4, Me.Tb1K.GetValue() - 12)
@@ -452,11 +452,11 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb3K.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(5, Me.Tb3K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ3K = Me.Tb3K.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand3kHz = Me.Tb3K.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -466,7 +466,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ3K = Me.Tb3K.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand3kHz = Me.Tb3K.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -475,7 +475,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(5, Me.Tb3K.GetValue() - 12)
@@ -492,11 +492,11 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb6K.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(6, Me.Tb6K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ6K = Me.Tb6K.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand6kHz = Me.Tb6K.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -506,7 +506,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ6K = Me.Tb6K.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand6kHz = Me.Tb6K.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -515,7 +515,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(6, Me.Tb6K.GetValue() - 12)
@@ -532,11 +532,11 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb12K.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(7, Me.Tb12K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ12K = Me.Tb12K.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand12kHz = Me.Tb12K.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -546,7 +546,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ12K = Me.Tb12K.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand12kHz = Me.Tb12K.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -555,7 +555,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(7, Me.Tb12K.GetValue() - 12)
@@ -572,11 +572,11 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb14K.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(8, Me.Tb14K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ14K = Me.Tb14K.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand14kHz = Me.Tb14K.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -586,7 +586,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ14K = Me.Tb14K.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand14kHz = Me.Tb14K.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -595,7 +595,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(8, Me.Tb14K.GetValue() - 12)
@@ -612,11 +612,11 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb16K.SetValue(12)
-            Dim bm As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(9, Me.Tb16K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EQ16K = Me.Tb16K.GetValue()
+            SettingsAccessor.GetSettings().EqualizerBand16kHz = Me.Tb16K.GetValue()
             SettingsAccessor.GetSettings().Save()
         End If
 
@@ -626,7 +626,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQ16K = Me.Tb16K.GetValue()
+        SettingsAccessor.GetSettings().EqualizerBand16kHz = Me.Tb16K.GetValue()
         SettingsAccessor.GetSettings().Save()
 
     End Sub
@@ -635,7 +635,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         If SettingsAccessor.GetSettings().EQEnable Then
             BM.SetEQBand(9, Me.Tb16K.GetValue() - 12)
@@ -654,22 +654,22 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = MyProjectHost.Forms.MainForm.cBassMod
+        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
         ' Reverb uses band index -1 and bands 0 to 9 run from 80 Hz to 16 kHz. Every handler here
         ' must keep that same mapping. When EQ is off, bands 0 to 9 get 0, which is flat. IIf
         ' evaluates both branches every time, so the stored values are always read.
-        BM.SetEQBand(-1, IIf(SettingsAccessor.GetSettings().EQEnable, CInt((SettingsAccessor.GetSettings().EQReverb - 20).ToString.Replace("â€““", Nothing)), 20))
-        BM.SetEQBand(0, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ80 - 12, 0))
-        BM.SetEQBand(1, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ170 - 12, 0))
-        BM.SetEQBand(2, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ310 - 12, 0))
-        BM.SetEQBand(3, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ600 - 12, 0))
-        BM.SetEQBand(4, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ1K - 12, 0))
-        BM.SetEQBand(5, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ3K - 12, 0))
-        BM.SetEQBand(6, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ6K - 12, 0))
-        BM.SetEQBand(7, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ12K - 12, 0))
-        BM.SetEQBand(8, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ14K - 12, 0))
-        BM.SetEQBand(9, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EQ16K - 12, 0))
+        BM.SetEQBand(-1, IIf(SettingsAccessor.GetSettings().EQEnable, CInt((SettingsAccessor.GetSettings().EQReverb - 20).ToString.Replace("-", Nothing)), 20))
+        BM.SetEQBand(0, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand80Hz - 12, 0))
+        BM.SetEQBand(1, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand170Hz - 12, 0))
+        BM.SetEQBand(2, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand310Hz - 12, 0))
+        BM.SetEQBand(3, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand600Hz - 12, 0))
+        BM.SetEQBand(4, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand1kHz - 12, 0))
+        BM.SetEQBand(5, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand3kHz - 12, 0))
+        BM.SetEQBand(6, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand6kHz - 12, 0))
+        BM.SetEQBand(7, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand12kHz - 12, 0))
+        BM.SetEQBand(8, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand14kHz - 12, 0))
+        BM.SetEQBand(9, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand16kHz - 12, 0))
 
         ' Skin colour entries 15, 16 and 17 give red, green and blue for the curve. The same three
         ' are used in every redraw.

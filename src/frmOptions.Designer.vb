@@ -108,17 +108,11 @@ Partial Class frmOptions
         '
         Me.TabImages.ImageStream = CType(resources.GetObject("imTabs.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.TabImages.TransparentColor = System.Drawing.Color.Transparent
-        Me.TabImages.Images.SetKeyName(0, "music_16x16.png")
-        Me.TabImages.Images.SetKeyName(1, "image_16x16.png")
-        Me.TabImages.Images.SetKeyName(2, "appearance_16x16.png")
-        Me.TabImages.Images.SetKeyName(3, "plugin_16x16.png")
-        Me.TabImages.Images.SetKeyName(4, "playlist_16x16.png")
         '
         'imLarge
         '
         Me.imLarge.ImageStream = CType(resources.GetObject("imLarge.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imLarge.TransparentColor = System.Drawing.Color.Transparent
-        Me.imLarge.Images.SetKeyName(0, "appearance_48x48.png")
         '
         'ButtonTable
         '

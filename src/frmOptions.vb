@@ -87,7 +87,7 @@ Public Class frmOptions
         CdPlayCheck.Checked = SettingsAccessor.GetSettings().GCDPlay
         CacheCheck.Checked = SettingsAccessor.GetSettings().GCache
         chkG_Loop.Checked = SettingsAccessor.GetSettings().GLoop
-        MsnCheck.Checked = SettingsAccessor.GetSettings().GMsn
+        MsnCheck.Checked = SettingsAccessor.GetSettings().GeneralMsn
 
         With SkinList
             .Items.Clear()
@@ -188,7 +188,7 @@ Public Class frmOptions
 
         PluginList.Items.Clear()
         ' Each row is shown as "Name (Version)" with image 0, in the order given by PluginsInfo.
-        With pCore.cBassMod.PluginsInfo
+        With frmPlayer.cBassMod.PluginsInfo
             For iOpt = 0 To .PluginCount - 1
                 PluginList.Items.Add(.Names(iOpt) & " (" & .Version(iOpt) & ")", 0)
             Next
@@ -267,7 +267,7 @@ Public Class frmOptions
         SettingsAccessor.GetSettings().GCDPlay = CdPlayCheck.Checked
         SettingsAccessor.GetSettings().GCache = CacheCheck.Checked
         SettingsAccessor.GetSettings().GLoop = chkG_Loop.Checked
-        SettingsAccessor.GetSettings().GMsn = MsnCheck.Checked
+        SettingsAccessor.GetSettings().GeneralMsn = MsnCheck.Checked
 
         SettingsAccessor.GetSettings().MRecursive = RecursiveCheck.Checked
         Dim sCount As String = HashtableRegistry.GetValuesText("AudioOptions")
@@ -360,7 +360,7 @@ Public Class frmOptions
                         ' The window is sized to fit the image plus the button row plus 2 px. For
                         ' example, a 275×116 image with a 30 px button row gives a 275×148 client
                         ' area.
-                        .ClientSize = New Size(bmpSkin.Width, bmpSkin.Height + .GetButtonsTable.Height + 2)
+                        .ClientSize = New Size(bmpSkin.Width, bmpSkin.Height + .tblButtons.Height + 2)
                         .BackgroundImage = bmpSkin
                         .ShowDialog(Me)
                     End With
@@ -457,13 +457,13 @@ Public Class frmOptions
             If .ShowDialog(Me) = DialogResult.OK Then
                 sFilePath = .FileName
                 If Not sFilePath Is Nothing Then
-                    iIdx = pCore.cBassMod.LoadPlugin(sFilePath)
+                    iIdx = frmPlayer.cBassMod.LoadPlugin(sFilePath)
                     ' LoadPlugin returns -1 on failure. On success the plugin's folder is
                     ' remembered as the start folder for the next open dialog.
                     If iIdx > -1 Then
                         SettingsAccessor.GetSettings().MPluginFolder = DATools.Tools.MainDIR(DATools.Tools.NoFile(sFilePath, False))
                         SettingsAccessor.GetSettings().Save()
-                        PluginList.Items.Add(pCore.cBassMod.PluginsInfo.Names(iIdx) & " (" & pCore.cBassMod.PluginsInfo.Version(iIdx) & ")", 0)
+                        PluginList.Items.Add(frmPlayer.cBassMod.PluginsInfo.Names(iIdx) & " (" & frmPlayer.cBassMod.PluginsInfo.Version(iIdx) & ")", 0)
                         If PluginList.Items.Count > 0 Then
                             PluginClearButton.Enabled = True
                         End If
@@ -483,7 +483,7 @@ Public Class frmOptions
         ' The row position in PluginList is used as the index into MPluginFiles, so the list must
         ' stay in the same order as that setting or the wrong plugin gets freed. The list row is
         ' removed only when FreePlugin reports success.
-        If pCore.cBassMod.FreePlugin(DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFiles.Item(iIdx))) Then
+        If frmPlayer.cBassMod.FreePlugin(DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFiles.Item(iIdx))) Then
             PluginList.Items.RemoveAt(iIdx)
         End If
 
@@ -501,7 +501,7 @@ Public Class frmOptions
         ' Walks backwards so each RemoveAt leaves the lower, still unvisited rows at their
         ' positions. A plugin that fails to free keeps its row.
         For iIdx = SettingsAccessor.GetSettings().MPluginFiles.Count - 1 To 0 Step -1
-            If pCore.cBassMod.FreePlugin(DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFiles.Item(iIdx))) Then
+            If frmPlayer.cBassMod.FreePlugin(DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFiles.Item(iIdx))) Then
                 PluginList.Items.RemoveAt(iIdx)
             End If
         Next

@@ -44,8 +44,8 @@ Public Class frmPlayer
             MsgBox("Missing Interop.UPNPLib.dll", MsgBoxStyle.Critical, "Error")
             End
         End If
-        If Not System.IO.File.Exists(System.AppDomain.CurrentDomain.BaseDirectory + "taglib-sharp.dll") Then
-            MsgBox("Missing taglib-sharp.dll", MsgBoxStyle.Critical, "Error")
+        If Not System.IO.File.Exists(System.AppDomain.CurrentDomain.BaseDirectory + "TagLibSharp.dll") Then
+            MsgBox("Missing TagLibSharp.dll", MsgBoxStyle.Critical, "Error")
             End
         End If
         If Not System.IO.File.Exists(System.AppDomain.CurrentDomain.BaseDirectory + "DATools.dll") Then
@@ -67,8 +67,8 @@ Public Class frmPlayer
                 Case Keys.Shift Or Keys.F1
                     Call HelpMenuHelper.ShowHelpTopic(Me, 1)
                 Case Keys.O Or Keys.Control
-                    If Not frmOpen.Visible Then
-                        frmOpen.Show(Me)
+                    If Not frmOptions.Visible Then
+                        frmOptions.Show(Me)
                     End If
                 Case Keys.F4 Or Keys.Alt
                     Application.Exit()
@@ -117,7 +117,7 @@ Public Class frmPlayer
             ' list is not written to the playlist file or the cache.
             cPlayList = New cListBoxData(cTmpPlayList)
             If frmPlaylist.Visible = True Then
-                frmPlaylist.PlaylistView.LoadItems(cPlayList)
+                frmPlaylist.lstPlayList.SetData(cPlayList)
             End If
         End If
 
@@ -133,7 +133,7 @@ Public Class frmPlayer
 
         ' On a real close, the music info set by ShowTime is replaced with the empty state, as
         ' Stop does.
-        If My.Settings.GMsn Then Call DAMsn.MSN.SetMusicInfo(StringResources.GetString(-1397163482), Nothing, Nothing, Nothing, Nothing, Nothing, False)
+        If My.Settings.GeneralMsn Then Call DAMsn.MSN.SetMusicInfo(StringResources.GetString(-1397163482), Nothing, Nothing, Nothing, Nothing, Nothing, False)
     End Sub
 
     Private Sub frmPlayer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -287,7 +287,7 @@ Public Class frmPlayer
                 iIndex = .ListEntryIndex(DATools.Tools.NoFile(sFile, False), DATools.Tools.NoPath(sFile, False))
                 If iIndex <> -1 Then
                     .Remove(iIndex)
-                    If frmPlaylist.Visible Then frmPlaylist.UpdateListTimer.Enabled = True
+                    If frmPlaylist.Visible Then frmPlaylist.tmrPlaylistUpdate.Enabled = True
                 End If
             End With
         End If
@@ -332,7 +332,7 @@ Public Class frmPlayer
 
         If PauseButton.Image Is Nothing = False Then PauseButton.Image = Nothing
 
-        If My.Settings.GMsn Then Call DAMsn.MSN.SetMusicInfo(StringResources.GetString(-1397163482), DATools.Tools.NoExt(DATools.Tools.NoPath(cBassMod.GetFile, True), False), Nothing, StringResources.GetString(-1397163303), Nothing, StringResources.GetString(-1397163327), True)
+        If My.Settings.GeneralMsn Then Call DAMsn.MSN.SetMusicInfo(StringResources.GetString(-1397163482), DATools.Tools.NoExt(DATools.Tools.NoPath(cBassMod.GetFile, True), False), Nothing, StringResources.GetString(-1397163303), Nothing, StringResources.GetString(-1397163327), True)
     End Sub
 
     Private Sub NextSong(ByVal bStop As Boolean) Handles cBassMod.TrackEnded
@@ -365,7 +365,7 @@ Public Class frmPlayer
                                 lNew = 0
                                 If My.Settings.GLoop = False Then Exit Sub
                             End If
-                            .StartPlay(cPlayList.GetData(lNew).Path + "\" + cPlayList.GetData(lNew).File)
+                            .StartPlay(cPlayList.GetData(lNew).FFolder + "\" + cPlayList.GetData(lNew).FText)
                             My.Settings.PLCurrent = lNew
                             My.Settings.Save()
                         End If
@@ -397,7 +397,7 @@ Public Class frmPlayer
                     PLSwitch(False)
                     Call ResetMenuBar()
                 Case 5
-                    frmOpen.Show(Me)
+                    frmOptions.Show(Me)
                 Case 7
                     bIsClosing = True
                     Application.Exit()
@@ -534,8 +534,8 @@ Public Class frmPlayer
                 ' _spareCounter is handed to SetText with the playlist title, like iSongWindow for
                 ' the main title. It is reset with it here.
                 ._spareCounter = 0
-                Call DAGraphix.Graphix.ClearText(.SongTitleDisplay)
-                Call DAGraphix.Graphix.ClearText(.StatusTimeDisplay)
+                Call DAGraphix.Graphix.ClearText(.pTitleText)
+                Call DAGraphix.Graphix.ClearText(.pTime)
             End If
         End With
 
@@ -586,9 +586,9 @@ Public Class frmPlayer
 
             ' The pool entry is mapped back to its index in cPlayList by folder and file.
             ' PLCurrent therefore always refers to cPlayList, never to the pool.
-            Dim i As Integer = cPlayList.ListEntryIndex(pcRandomArray.GetData(l).Path, pcRandomArray.GetData(l).File)
+            Dim i As Integer = cPlayList.ListEntryIndex(pcRandomArray.GetData(l).FFolder, pcRandomArray.GetData(l).FText)
             If i > -1 Then
-                cBassMod.StartPlay(cPlayList.GetData(i).Path + "\" + cPlayList.GetData(i).File)
+                cBassMod.StartPlay(cPlayList.GetData(i).FFolder + "\" + cPlayList.GetData(i).FText)
                 My.Settings.PLCurrent = i
                 My.Settings.Save()
 
@@ -706,7 +706,7 @@ Public Class frmPlayer
             My.Settings.Save()
 
             Call ClearDisplay()
-            cBassMod.StartPlay(cPlayList.GetData(lPrev).Path + "\" + cPlayList.GetData(lPrev).File)
+            cBassMod.StartPlay(cPlayList.GetData(lPrev).FFolder + "\" + cPlayList.GetData(lPrev).FText)
         End If
     End Sub
 
@@ -728,7 +728,7 @@ Public Class frmPlayer
                 If .Visible Then
                     ' A selected row in a visible playlist window takes precedence over PLCurrent.
                     ' -1 means nothing is selected.
-                    lCur = .PlaylistView.ListSelectedIndex
+                    lCur = .lstPlayList.GetCurrentIndex
                     If lCur = -1 Then lCur = My.Settings.PLCurrent
                 Else
                     lCur = My.Settings.PLCurrent
@@ -739,7 +739,7 @@ Public Class frmPlayer
         End If
 
 
-        cBassMod.StartPlay(cPlayList.GetData(lCur).Path + "\" + cPlayList.GetData(lCur).File)
+        cBassMod.StartPlay(cPlayList.GetData(lCur).FFolder + "\" + cPlayList.GetData(lCur).FText)
 
         ' Settings are saved only when the playing index actually changed.
         If My.Settings.PLCurrent <> lCur Then
@@ -802,7 +802,7 @@ Public Class frmPlayer
                 frmVideo.Close()
             End If
             If PauseButton.Image Is Nothing = False Then PauseButton.Image = Nothing
-            If My.Settings.GMsn Then Call DAMsn.MSN.SetMusicInfo(StringResources.GetString(-1397163482), Nothing, Nothing, Nothing, Nothing, Nothing, False)
+            If My.Settings.GeneralMsn Then Call DAMsn.MSN.SetMusicInfo(StringResources.GetString(-1397163482), Nothing, Nothing, Nothing, Nothing, Nothing, False)
         End If
     End Sub
 
@@ -829,7 +829,7 @@ Public Class frmPlayer
             My.Settings.Save()
 
             Call ClearDisplay()
-            cBassMod.StartPlay(cPlayList.GetData(lNext).Path + "\" + cPlayList.GetData(lNext).File)
+            cBassMod.StartPlay(cPlayList.GetData(lNext).FFolder + "\" + cPlayList.GetData(lNext).FText)
         End If
     End Sub
 
@@ -1026,7 +1026,7 @@ Public Class frmPlayer
 
             With frmPlaylist
                 If .Visible Then
-                    Call DAGraphix.Graphix.DrawString(.SongTitleDisplay, SkinManager.PlayerBitmaps(1), DAGraphix.Graphix.SetText(DATools.Tools.FormatNumber(My.Settings.PLCurrent + 1, 100, "0in") + ". " + DATools.Tools.NoExt(DATools.Tools.NoPath(cBassMod.GetFile, True), False), 17, ._spareCounter, My.Settings.GAutoScroll))
+                    Call DAGraphix.Graphix.DrawString(.pTitleText, SkinManager.PlayerBitmaps(1), DAGraphix.Graphix.SetText(DATools.Tools.FormatNumber(My.Settings.PLCurrent + 1, 100, "0in") + ". " + DATools.Tools.NoExt(DATools.Tools.NoPath(cBassMod.GetFile, True), False), 17, ._spareCounter, My.Settings.GAutoScroll))
                 End If
             End With
             Call DAGraphix.Graphix.DrawString(BitRateDisplay, SkinManager.PlayerBitmaps(1), Math.Round(cBassMod.GetBitRate).ToString)
@@ -1050,7 +1050,7 @@ Public Class frmPlayer
                     'Update Time if it is visible
                     With frmPlaylist
                         If .Visible Then
-                            Call DAGraphix.Graphix.DrawString(.StatusTimeDisplay, SkinManager.PlayerBitmaps(1), sTime)
+                            Call DAGraphix.Graphix.DrawString(.pTime, SkinManager.PlayerBitmaps(1), sTime)
                         End If
                     End With
                 End If
@@ -1066,16 +1066,16 @@ Public Class frmPlayer
 
         With frmPlaylist
             If .Visible Then
-                Call DAGraphix.Graphix.DrawString(.StatusTimeDisplay, SkinManager.PlayerBitmaps(0), "00:00:00")
+                Call DAGraphix.Graphix.DrawString(.pTime, SkinManager.PlayerBitmaps(0), "00:00:00")
                 ' The length of the playing entry is stored in the playlist before the view is
                 ' reloaded, so the row shows it.
                 cPlayList.SetTime(My.Settings.PLCurrent, DATools.Tools.GetDuration(cBassMod.GetLength))
 
                 If My.Settings.GAutoHighlight Then
-                    .PlaylistView.HighlightItem(My.Settings.PLCurrent)
+                    .lstPlayList.SelectSingleItem(My.Settings.PLCurrent)
                 End If
 
-                .PlaylistView.LoadItems(cPlayList)
+                .lstPlayList.SetData(cPlayList)
             End If
         End With
     End Sub
@@ -1094,7 +1094,7 @@ Public Class frmPlayer
             cPlayList = New cListBoxData(cTmpPlayList)
             With frmPlaylist
                 If .Visible Then
-                    .UpdateListTimer.Enabled = True
+                    .tmrPlaylistUpdate.Enabled = True
                 End If
             End With
             bCDMode = False
@@ -1113,15 +1113,15 @@ Public Class frmPlayer
                     ' visible. Otherwise it keeps its old value.
                     My.Settings.PLCurrent = 0
                     My.Settings.Save()
-                    .PlaylistView.LoadItems(cPlayList)
-                    If My.Settings.GAutoHighlight Then .PlaylistView.HighlightItem(My.Settings.PLCurrent)
+                    .lstPlayList.SetData(cPlayList)
+                    If My.Settings.GAutoHighlight Then .lstPlayList.SelectSingleItem(My.Settings.PLCurrent)
                 End If
             End With
             bCDMode = True
             ' With GCDPlay on, playback starts at the first CD track right after the switch.
             If My.Settings.GCDPlay Then
                 With cPlayList
-                    cBassMod.StartPlay(.GetData(0).Path + "\" + .GetData(0).File)
+                    cBassMod.StartPlay(.GetData(0).FFolder + "\" + .GetData(0).FText)
                 End With
             End If
         End If

@@ -113,6 +113,10 @@ Public Class frmPlaylist
         SkinManager.ApplySkinToForm(Me)
         'Load ListBox
         With lstPlayList
+            .AddItemActivated(AddressOf PlayItem)
+            .AddListEnded(AddressOf lstPlayList_ListEnded)
+            .AddWheelScrolled(AddressOf lstPlayList_WheelScrolled)
+            .AddTopIndexChanged(AddressOf lstPlayList_TopIndexChanged)
             .SetData(My.Forms.frmPlayer.cPlayList)
             If My.Settings.GAutoHighlight = True Then
                 .SelectSingleItem(My.Settings.PLCurrent)
@@ -644,7 +648,7 @@ Public Class frmPlaylist
         Dim cLC As cListBoxData = lstPlayList._items
         Dim i As Integer
         For i = cLC.Count - 1 To 0 Step -1
-            If FileOrDirExists(cLC.GetData(i).Artist & StringResources.GetString(-1397169669) & cLC.GetData(i).Title) = False Then
+            If FileOrDirExists(cLC.GetData(i).FFolder & StringResources.GetString(-1397169669) & cLC.GetData(i).FText) = False Then
                 RemoveItem(i)
             End If
         Next
@@ -663,17 +667,17 @@ Public Class frmPlaylist
             Select Case CInt(m.Tag)
                 Case 0
                     With My.Forms.frmPlayer
-                        .cPlayList.Sort(False, Nothing, MediaInfo.SortKey.Normal)
+                        .cPlayList.Sort(False, Nothing, ListItem.SortMethod.Title)
                         tmrPlaylistUpdate.Enabled = True
                     End With
                 Case 1
                     With My.Forms.frmPlayer
-                        .cPlayList.Sort(False, Nothing, MediaInfo.SortKey.RND)
+                        .cPlayList.Sort(False, Nothing, ListItem.SortMethod.Times)
                         tmrPlaylistUpdate.Enabled = True
                     End With
                 Case 2
                     With My.Forms.frmPlayer
-                        .cPlayList.Sort(True, .cPlayList, MediaInfo.SortKey.Normal)
+                        .cPlayList.Sort(True, .cPlayList, ListItem.SortMethod.Title)
                         tmrPlaylistUpdate.Enabled = True
                     End With
             End Select
@@ -741,16 +745,16 @@ Public Class frmPlaylist
     End Sub
 
     'playing & removing
-    Private Sub PlayItem(ByVal lsit As Integer) Handles lstPlayList.ItemActivated
+    Private Sub PlayItem(ByVal lsit As Integer)
         On Error Resume Next
         With My.Forms.frmPlayer
             ' The index is saved before playback starts, so PLCurrent matches the playing entry.
             My.Settings.PLCurrent = lsit
             My.Settings.Save()
-            .cBassMod.PlayMedia(.cPlayList.GetData(lsit).Artist & StringResources.GetString(-1397169669) & .cPlayList.GetData(lsit).Title)
+            .cBassMod.StartPlay(.cPlayList.GetData(lsit).FFolder & StringResources.GetString(-1397169669) & .cPlayList.GetData(lsit).FText)
         End With
     End Sub
-    Private Sub lstPlayList_ListEnded() Handles lstPlayList.ListEnded
+    Private Sub lstPlayList_ListEnded()
         On Error Resume Next
         ' The largest top index the list can scroll to becomes the slider's Maximum. If the slider
         ' was at its maximum, it stays pinned there after the range changes.
@@ -778,7 +782,7 @@ Public Class frmPlaylist
         ' player follows the list box's current contents.
         My.Forms.frmPlayer.cPlayList = New cListBoxData(lstPlayList.GetData())
     End Sub
-    Private Sub lstPlayList_WheelScrolled(ByVal iDelta As Integer) Handles lstPlayList.WheelScrolled
+    Private Sub lstPlayList_WheelScrolled(ByVal iDelta As Integer)
         On Error Resume Next
         Dim sLine As String = iDelta.ToString
         ' The direction comes from the first character of the delta's text. Each event moves 3
@@ -799,7 +803,7 @@ Public Class frmPlaylist
         End If
     End Sub
 
-    Private Sub lstPlayList_TopIndexChanged(ByVal value As Integer) Handles lstPlayList.TopIndexChanged
+    Private Sub lstPlayList_TopIndexChanged(ByVal value As Integer)
         On Error Resume Next
         ' Top indices above Maximum are not passed to the slider.
         If value <= tbSlider.GetMaximum() Then

@@ -33,48 +33,48 @@ Public Class frmPresets
 			Dim tmpInt as Integer
 			
 			tmpInt = CInt(thesplits(1))
-			.TbReverb.Value = tmpInt
+			.TbReverb.SetValue(tmpInt)
 			My.Settings.EQReverb = tmpInt
 			
 			tmpInt = CInt(thesplits(2))
-			.Tb80.Value = tmpInt
-			My.Settings.EQ80 = tmpInt
+			.Tb80.SetValue(tmpInt)
+			My.Settings.EqualizerBand80Hz = tmpInt
 			
 			tmpInt = CInt(thesplits(3))
-			.Tb170.Value = tmpInt
-			My.Settings.EQ170 = tmpInt
+			.Tb170.SetValue(tmpInt)
+			My.Settings.EqualizerBand170Hz = tmpInt
 			
 			tmpInt = CInt(thesplits(4))
-			.Tb310.Value = tmpInt
-			My.Settings.EQ310 = tmpInt
+			.Tb310.SetValue(tmpInt)
+			My.Settings.EqualizerBand310Hz = tmpInt
 			
 			tmpInt = CInt(thesplits(5))
-			.Tb600.Value = tmpInt
-			My.Settings.EQ600 = tmpInt
+			.Tb600.SetValue(tmpInt)
+			My.Settings.EqualizerBand600Hz = tmpInt
 			
 			tmpInt = CInt(thesplits(6))
-			.Tb1K.Value = tmpInt
-			My.Settings.EQ1K = tmpInt
+			.Tb1K.SetValue(tmpInt)
+			My.Settings.EqualizerBand1kHz = tmpInt
 			
 			tmpInt = CInt(thesplits(7))
-			.Tb3K.Value = tmpInt
-			My.Settings.EQ3K = tmpInt
+			.Tb3K.SetValue(tmpInt)
+			My.Settings.EqualizerBand3kHz = tmpInt
 			
 			tmpInt = CInt(thesplits(8))
-			.Tb6K.Value = tmpInt
-			My.Settings.EQ6K = tmpInt
+			.Tb6K.SetValue(tmpInt)
+			My.Settings.EqualizerBand6kHz = tmpInt
 			
 			tmpInt = CInt(thesplits(9))
-			.Tb12K.Value = tmpInt
-			My.Settings.EQ12K = tmpInt
+			.Tb12K.SetValue(tmpInt)
+			My.Settings.EqualizerBand12kHz = tmpInt
 			
 			tmpInt = CInt(thesplits(10))
-			.Tb14K.Value = tmpInt
-			My.Settings.EQ14K = tmpInt
+			.Tb14K.SetValue(tmpInt)
+			My.Settings.EqualizerBand14kHz = tmpInt
 			
 			tmpInt = CInt(thesplits(11))
-			.Tb16K.Value = tmpInt
-			My.Settings.EQ16K = tmpInt
+			.Tb16K.SetValue(tmpInt)
+			My.Settings.EqualizerBand16kHz = tmpInt
 			
 			My.Settings.Save()
 			
@@ -82,7 +82,7 @@ Public Class frmPresets
 		
 		' Reverb is sent as its distance from 20, and the Replace drops the sign, so 5 and 35 both
 		' give 15.
-		With frmMain.cBassMod
+		With frmPlayer.cBassMod
 			' Reverb
 			.SetEQBand(-1,CInt((CInt(thesplits(1)) - 20).ToString.Replace("-","")))
 			For i As Integer = 1 To 10
@@ -90,7 +90,7 @@ Public Class frmPresets
 				' -12.
 				.SetEQBand(i-1, CInt(thesplits(i+1))-12)
 			Next
-			Graphix.DrawEQGraph(frmEQ.PBGraph, .GetEQBand(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
+			Graphix.DrawEQGraph(frmEQ.PBGraph, .GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
 		End With
 		
 	End Sub

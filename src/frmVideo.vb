@@ -40,8 +40,8 @@ Public Class frmVideo
                 Case Keys.F1 Or Keys.Shift
                     HelpMenuHelper.ShowHelpTopic(Me, 1)
                 Case Keys.O Or Keys.Control
-                    If Not My.Forms.frmOpen.Visible Then
-                        My.Forms.frmOpen.Show(My.Forms.frmPlayer)
+                    If Not My.Forms.frmOptions.Visible Then
+                        My.Forms.frmOptions.Show(My.Forms.frmPlayer)
                     End If
                 ' Returns without calling the base. The key is reported as unhandled while the
                 ' whole application shuts down.
@@ -99,8 +99,8 @@ Public Class frmVideo
     Private Sub FrmVideo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         With My.Forms.frmPlayer
-            If StrComp(FileName, .cBassMod.CurrentFile, vbTextCompare) = 0 Then
-                .cBassMod.StopPlayback()
+            If StrComp(FileName, .cBassMod.GetFile, vbTextCompare) = 0 Then
+                .cBassMod.StopPlay()
                 .ClearDisplay()
             End If
         End With
