@@ -43,6 +43,17 @@ Partial Friend NotInheritable Class MySettings
             Return defaultInstance
         End Get
     End Property
+
+    ''' <summary>
+    ''' Mono writes a setting that was never read as empty, which then hides its default on the next
+    ''' start. Each setting is read once before saving, so its default is written.
+    ''' </summary>
+    Public Overrides Sub Save()
+        For Each pSetting As Global.System.Configuration.SettingsProperty In Me.Properties
+            Me(pSetting.Name) = Me(pSetting.Name)
+        Next
+        MyBase.Save()
+    End Sub
 End Class
 End Namespace
 
