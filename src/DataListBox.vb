@@ -281,9 +281,9 @@ Partial Public NotInheritable Class DataListBox
 
 
         ' Column widths come from sample text in the current font: the number column fits five
-        ' digits and a dot, and the duration column fits "00:00".
+        ' digits and a dot, and the duration column fits "00:00:00".
         Dim BorderLeft As Integer = GetTextSize(eventArgs.Graphics, "99999.")
-        Dim BorderRight As Integer = GetTextSize(eventArgs.Graphics, "00:00")
+        Dim BorderRight As Integer = GetTextSize(eventArgs.Graphics, "00:00:00")
         ' The gradient spans one row. It uses VisibleItems as left by Load or the previous paint,
         ' because that value is refreshed only after the brush is built.
         Dim GradientRect As New Rectangle(0, 0, Me.Width, VisibleItems)
