@@ -22,9 +22,9 @@ Public NotInheritable Class TrackItem
 
     Public Function CompareTo(ByVal other As TrackItem) As Integer Implements IComparable(Of TrackItem).CompareTo
         On Error Resume Next
-        ' A Nothing SortKey or other throws. On Error Resume Next then leaves the result at 0, so
-        ' such items compare equal to anything.
-        CompareTo = SortKey.CompareTo(other.SortKey)
+        ' A Nothing SortKey sorts before any text. A Nothing other throws, and On Error Resume
+        ' Next then leaves the result at 0.
+        CompareTo = String.Compare(SortKey, other.SortKey)
     End Function
 
 End Class

@@ -167,10 +167,10 @@ Partial Public NotInheritable Class DataListBox
             Case System.Windows.Forms.Keys.ControlKey
                 mCtrlDown = True
 
-                ' On the first press only, all three anchors are set from MouseSelected.
+                ' On the first press only, all three anchors are set from the item under the mouse.
                 If Not mProcessAll Then
                     mProcessAll = True
-                    SelectedItem = MouseSelected
+                    SelectedItem = MouseSelected + TopIndex
 
                     mFirstShift = SelectedItem
                     mLastShift = SelectedItem
@@ -194,7 +194,7 @@ Partial Public NotInheritable Class DataListBox
 
                 If Not mProcessAll Then
                     mProcessAll = True
-                    SelectedItem = MouseSelected
+                    SelectedItem = MouseSelected + TopIndex
 
                     mFirstShift = SelectedItem
                     mLastShift = SelectedItem
@@ -620,9 +620,8 @@ Partial Public NotInheritable Class DataListBox
         On Error Resume Next
         If NewIndex <= _items.Count - 1 Then
 
-            ' Jumps the view only when the list is longer than the visible rows, comparing with
-            ' Count - 1.
-            If GetVisibleRowCount() < _items.Count - 1 Then
+            ' Jumps the view only when the list is longer than the visible rows.
+            If GetVisibleRowCount() < _items.Count Then
                 TopIndex = NewIndex
             End If
 

@@ -160,17 +160,17 @@ Public NotInheritable Class FileScanner
     ''' <param name="includeSubfolders">if set to <c>true</c> [search sub directories].</param>
     ''' <remarks></remarks>
     Public Sub ScanFolder(ByVal root As DirectoryInfo, ByVal filePattern As String, ByVal directoryPattern As String, ByVal includeSubfolders As Boolean)
-        On Error Resume Next
         ' Each scan starts with fresh lists. ArrayLists handed out before this call are not
         ' cleared.
         FoundFiles = New ArrayList
         FoundDirs = New ArrayList
 
         ' A Nothing root keeps the directory set earlier through the constructor or
-        ' SetRootDirectory.
+        ' SetRootDirectory. With neither, the caller gets the exception and no scan starts.
         If Not IsNothing(root) Then Dir = root
 
         If IsNothing(Dir) Then Throw New ArgumentException("dir parameter is not valid.", "dir")
+        On Error Resume Next
 
         If IsNothing(filePattern) OrElse filePattern.Length = 0 Then
             ' An empty or missing file pattern matches every file.
@@ -181,10 +181,9 @@ Public NotInheritable Class FileScanner
         End If
 
         If IsNothing(directoryPattern) OrElse directoryPattern.Length = 0 Then
-            ' This holds one empty entry rather than none, so each folder is queried once with an
-            ' empty pattern.
+            ' An empty or missing directory pattern matches every subfolder.
             ExclSearch = New StringCollection()
-            ExclSearch.Add(String.Empty)
+            ExclSearch.Add("*")
         Else
             ExclSearch = GetSearchPatterns(directoryPattern)
         End If
@@ -235,9 +234,8 @@ Public NotInheritable Class FileScanner
 
     Private Sub DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackWork.DoWork
         On Error Resume Next
-        ' Any exception other than UnauthorizedAccessException leaves CollectTracks at once. It
-        ' ends the whole scan here, keeping what was found so far, and ScanCompleted is still
-        ' raised.
+        ' A folder that is denied or fails to read (IOException, such as a path that is too long)
+        ' is passed over, and the scan goes on with the next one.
         CollectTracks(Dir)
     End Sub
 #End Region
@@ -247,12 +245,13 @@ Public NotInheritable Class FileScanner
     Private Sub CollectTracks(ByVal folder As DirectoryInfo)
         Try
             ' Each pattern queries the folder separately, so a file matching two patterns, such as
-            ' *.mp3 and *.*, is listed twice. Denied access skips the folder's remaining patterns,
-            ' but its subfolders are still tried.
+            ' *.mp3 and *.*, is listed twice. Denied access or an I/O error skips the folder's
+            ' remaining patterns, but its subfolders are still tried.
             For Each sp As String In SearchPattern
                 FoundFiles.AddRange(folder.GetFiles(sp))
             Next
         Catch ex As UnauthorizedAccessException
+        Catch ex As IOException
         End Try
 
         Try
@@ -262,8 +261,8 @@ Public NotInheritable Class FileScanner
                 ' non-matching one is never reached.
                 For Each s As String In ExclSearch
                     tmpDir.AddRange(folder.GetDirectories(s))
-                    FoundDirs.AddRange(tmpDir)
                 Next
+                FoundDirs.AddRange(tmpDir)
                 ' The walk is depth first: a folder's files are added before those of its
                 ' subfolders.
                 For Each s As DirectoryInfo In tmpDir
@@ -271,6 +270,7 @@ Public NotInheritable Class FileScanner
                 Next
             End If
         Catch ex As UnauthorizedAccessException
+        Catch ex As IOException
         End Try
     End Sub
 #End Region

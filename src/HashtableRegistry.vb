@@ -25,7 +25,7 @@ Module HashtableRegistry
 
             If htb.ContainsKey(subKey.ToLower) Then htb.Remove(subKey.ToLower)
 
-            htb.Add(subKey, subItem)
+            htb.Add(subKey.ToLower, subItem)
             htb = Nothing
 
         End If

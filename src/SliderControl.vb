@@ -244,6 +244,8 @@ Public NotInheritable Class SliderControl
     ''' <remarks></remarks>
     Public Sub SetOrientation(ByVal value As Orientation)
         On Error Resume Next
+        ' Setting the orientation it already has changes nothing.
+        If value = _Orientation Then Exit Sub
         ' _Orientation is set before the swapped thumb size is applied, so SetThumbSize measures
         ' InflatedValue along the new axis.
         _Orientation = value
@@ -268,7 +270,7 @@ Public NotInheritable Class SliderControl
         ' While ValueCanBeChanged is False, Value is pulled up to a raised minimum. Neither limit
         ' setter moves the thumb; that waits for the next CalcSliderRect.
         If Not ValueCanBeChanged Then
-            If value >= _Maximum Then value = _Maximum + 10
+            If value >= _Maximum Then value = _Maximum - 10
 
             If _Value < value Then _Value = value
         End If
@@ -287,7 +289,7 @@ Public NotInheritable Class SliderControl
     Public Sub SetMaximum(ByVal value As Integer)
         On Error Resume Next
         If Not ValueCanBeChanged Then
-            If value <= _Minimum Then value = _Minimum - 10
+            If value <= _Minimum Then value = _Minimum + 10
 
             ' While ValueCanBeChanged is False, Value is pulled down to a lowered maximum.
             If _Value > value Then _Value = value
@@ -429,10 +431,9 @@ Public NotInheritable Class SliderControl
                 CallerRect.Width = Width - 1
                 Dim x As Integer = 0 'when used halved controls, the value of this is negative. 
                 If _Minimum < 0 Then x = Math.Abs(_Minimum)
-                ' With Minimum 0 the position counts down from the top, so Maximum sits at
-                ' CallerRect.Y. For Y 10, Height 80 and Value 25 of 100 this gives 10 + 80 * 0.75
-                ' = 70.
-                SetOrginalPoint(CInt(CallerRect.Y + (CallerRect.Height * ((_Maximum + x - _Value - x - (_Minimum + x)) / (_Maximum + x - (_Minimum + x))))))
+                ' The position counts down from the top, so Maximum sits at CallerRect.Y. For Y 10,
+                ' Height 80 and Value 25 of 0..100 this gives 10 + 80 * 0.75 = 70.
+                SetOrginalPoint(CInt(CallerRect.Y + (CallerRect.Height * ((_Maximum + x - _Value - x) / (_Maximum + x - (_Minimum + x))))))
             End If
         Catch ex As Exception
         End Try
@@ -471,7 +472,7 @@ Public NotInheritable Class SliderControl
             Else
                 x1 = 0
                 If _Minimum < 0 Then x1 = Math.Abs(_Minimum)
-                SetValue(_Maximum + x1 - CInt((OrginalPoint - CallerRect.Y) / (CDbl(CallerRect.Height) / CDbl((_Maximum + x1) - (_Minimum + x1))) + (_Minimum + x1)) - x1)
+                SetValue(_Maximum + x1 - CInt((OrginalPoint - CallerRect.Y) / (CDbl(CallerRect.Height) / CDbl((_Maximum + x1) - (_Minimum + x1)))) - x1)
                 SetOrginalPoint(e.Y)
             End If
 

@@ -153,13 +153,12 @@ Public Class cListBoxData
     End Sub
 
     Public Sub Save(ByVal FileName As String)
-        On Error Resume Next
-
-        ' The old file is deleted because OpenOrCreate does not truncate. An empty list leaves no
-        ' file at all.
-        If FileOrDirExists(FileName) = True Then Kill(FileName)
+        ' Create truncates the old file only once it is open for writing, so a file that cannot
+        ' be written keeps its old list, and the error goes to the caller. An empty list leaves
+        ' no file at all.
+        If ListData.Count = 0 And FileOrDirExists(FileName) = True Then Kill(FileName)
         If ListData.Count > 0 Then
-            Dim fs As FileStream = File.Open(FileName, FileMode.OpenOrCreate, FileAccess.Write), _
+            Dim fs As FileStream = File.Open(FileName, FileMode.Create, FileAccess.Write), _
                 sw As New StreamWriter(fs)
 
             Dim li As ListItem

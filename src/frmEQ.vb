@@ -330,7 +330,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb310.SetValue(12)
             Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             bm.SetEQBand(2, Me.Tb310.GetValue() - 12)

@@ -135,34 +135,34 @@ Public Class frmOptions
             End If
         End If
         With FolderList.Items
-            .Item(0).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "audio")))
-            .Item(1).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "m3u")))
-            .Item(2).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "pls")))
-            If CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "itpc"))) AndAlso _
-                CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "pls"))) Then
+            .Item(0).Checked = HashtableRegistry.GetValue("AudioOptions", "audio") = "TRUE"
+            .Item(1).Checked = HashtableRegistry.GetValue("AudioOptions", "m3u") = "TRUE"
+            .Item(2).Checked = HashtableRegistry.GetValue("AudioOptions", "pls") = "TRUE"
+            If HashtableRegistry.GetValue("AudioOptions", "itpc") = "TRUE" AndAlso _
+                HashtableRegistry.GetValue("AudioOptions", "pls") = "TRUE" Then
                 .Item(3).Checked = True
             Else
                 .Item(3).Checked = False
             End If
-            .Item(4).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "cd")))
-            .Item(5).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "folder")))
-            .Item(6).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "cover")))
-            .Item(7).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "itunes")))
-            .Item(8).Checked = CBool(CInt(HashtableRegistry.GetValue("AudioOptions", "radio")))
+            .Item(4).Checked = HashtableRegistry.GetValue("AudioOptions", "cd") = "TRUE"
+            .Item(5).Checked = HashtableRegistry.GetValue("AudioOptions", "folder") = "TRUE"
+            .Item(6).Checked = HashtableRegistry.GetValue("AudioOptions", "cover") = "TRUE"
+            .Item(7).Checked = HashtableRegistry.GetValue("AudioOptions", "itunes") = "TRUE"
+            .Item(8).Checked = HashtableRegistry.GetValue("AudioOptions", "radio") = "TRUE"
 
-            .Item(9).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "video")))
-            .Item(10).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "subtitle")))
-            .Item(11).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "dvd")))
-            .Item(12).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "vcd")))
-            If CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "vcd"))) AndAlso _
-                CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "dvdts"))) Then
+            .Item(9).Checked = HashtableRegistry.GetValue("VideoOptions", "video") = "TRUE"
+            .Item(10).Checked = HashtableRegistry.GetValue("VideoOptions", "subtitle") = "TRUE"
+            .Item(11).Checked = HashtableRegistry.GetValue("VideoOptions", "dvd") = "TRUE"
+            .Item(12).Checked = HashtableRegistry.GetValue("VideoOptions", "vcd") = "TRUE"
+            If HashtableRegistry.GetValue("VideoOptions", "vcd") = "TRUE" AndAlso _
+                HashtableRegistry.GetValue("VideoOptions", "dvdts") = "TRUE" Then
                 .Item(13).Checked = True
             Else
                 .Item(13).Checked = False
             End If
 
-            .Item(14).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "anim")))
-            .Item(15).Checked = CBool(CInt(HashtableRegistry.GetValue("VideoOptions", "animwatch")))
+            .Item(14).Checked = HashtableRegistry.GetValue("VideoOptions", "anim") = "TRUE"
+            .Item(15).Checked = HashtableRegistry.GetValue("VideoOptions", "animwatch") = "TRUE"
         End With
 
         ' Stored values 0 to 7 map to the radios in the order NoneRadio to OscRadio. Any other
@@ -363,6 +363,9 @@ Public Class frmOptions
                         .ClientSize = New Size(bmpSkin.Width, bmpSkin.Height + .tblButtons.Height + 2)
                         .BackgroundImage = bmpSkin
                         .ShowDialog(Me)
+                        ' Releases the image, and with it the file, once the preview is closed.
+                        .BackgroundImage = Nothing
+                        bmpSkin.Dispose()
                     End With
                 End If
             End With
@@ -397,9 +400,9 @@ Public Class frmOptions
                         End If
                     Case 4, 5, 6, 7, 8
                         If .Item(e.Item.Index).Checked Then
-                            HashtableRegistry.SetValue("AudioOptions", sOpMain(e.Item.Index + 1), "TRUE")
+                            HashtableRegistry.SetValue("AudioOptions", sOpMain(e.Item.Index), "TRUE")
                         Else
-                            HashtableRegistry.RemoveValue("AudioOptions", sOpMain(e.Item.Index + 1))
+                            HashtableRegistry.RemoveValue("AudioOptions", sOpMain(e.Item.Index))
                         End If
                     ' Row 3 turns both "itpc" and "pls" on or off together. On load it shows as
                     ' checked only when both keys are present.
@@ -421,9 +424,9 @@ Public Class frmOptions
                         End If
                     Case 14, 15
                         If .Item(e.Item.Index).Checked Then
-                            HashtableRegistry.SetValue("VideoOptions", sOpVideo(e.Item.Index - 8), "TRUE")
+                            HashtableRegistry.SetValue("VideoOptions", sOpVideo(e.Item.Index - 10), "TRUE")
                         Else
-                            HashtableRegistry.RemoveValue("VideoOptions", sOpVideo(e.Item.Index - 8))
+                            HashtableRegistry.RemoveValue("VideoOptions", sOpVideo(e.Item.Index - 10))
                         End If
                     ' Row 13 pairs "vcd" with "dvdts" in the same way row 3 pairs "itpc" with
                     ' "pls".

@@ -90,9 +90,10 @@ Public Class frmPlayer
     Private Sub frmPlayer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         ' With GMinimize on, closing hides every form except frmHidden and cancels the close. Only
-        ' paths that set bIsClosing first get past this. Application.Exit also raises FormClosing.
+        ' paths that set bIsClosing first, and a Windows log-off or shutdown, get past this.
+        ' Application.Exit also raises FormClosing.
         If My.Settings.GMinimize = True Then
-            If bIsClosing = False Then
+            If bIsClosing = False And e.CloseReason <> CloseReason.WindowsShutDown Then
                 Dim x As Integer
                 With TrayIcon
                     .Visible = True
@@ -1107,12 +1108,12 @@ Public Class frmPlayer
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(AddressOf CDLoadAfterEject))
         Else
+            ' PLCurrent is reset to the first CD track, whether or not the playlist window is
+            ' visible.
+            My.Settings.PLCurrent = 0
+            My.Settings.Save()
             With frmPlaylist
                 If .Visible Then
-                    ' PLCurrent is reset to the first CD track only while the playlist window is
-                    ' visible. Otherwise it keeps its old value.
-                    My.Settings.PLCurrent = 0
-                    My.Settings.Save()
                     .lstPlayList.SetData(cPlayList)
                     If My.Settings.GAutoHighlight Then .lstPlayList.SelectSingleItem(My.Settings.PLCurrent)
                 End If

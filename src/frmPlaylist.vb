@@ -564,7 +564,7 @@ Public Class frmPlaylist
                                     If AddExt.Substring(0, 1) = StringResources.GetString(-1397162539) Then
                                         AddExt = AddExt.Substring(1)
                                     End If
-                                    If AddExt.Substring(AddExt.Length - 2, 1) = StringResources.GetString(-1397162539) Then
+                                    If AddExt.Substring(AddExt.Length - 1, 1) = StringResources.GetString(-1397162539) Then
                                         AddExt = AddExt.Substring(0, AddExt.Length - 1)
                                     End If
                                 End If
@@ -731,12 +731,17 @@ Public Class frmPlaylist
                         End If
                         If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                             If .FileName IsNot Nothing Then
-                                My.Settings.PLFolder = NoFile(.FileName, True)
-                                My.Settings.PLFile = NoPath(.FileName, True)
-                                ' The folder and name are stored in settings before the playlist
-                                ' file is written.
-                                My.Settings.Save()
+                                ' The folder and name are stored in settings only once the
+                                ' playlist file is written; a failed write is shown instead.
+                                Err.Clear()
                                 My.Forms.frmPlayer.cPlayList.Save(.FileName)
+                                If Err.Number <> 0 Then
+                                    MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+                                Else
+                                    My.Settings.PLFolder = NoFile(.FileName, True)
+                                    My.Settings.PLFile = NoPath(.FileName, True)
+                                    My.Settings.Save()
+                                End If
                             End If
                         End If
                     End With

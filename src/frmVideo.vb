@@ -171,15 +171,16 @@ Public Class frmVideo
                 SettingsAccessor.GetSettings.Save()
             Else
                 ' Fullscreen: the video spans the full width, keeps the aspect-derived height, and
-                ' is centred vertically. Example: form height 1080 and video height 800 give Top =
-                ' 540 - 400 = 140.
+                ' is centred vertically. The skin edges are hidden, so neither they nor the corners
+                ' count. Example: width 1280 and native 320x240 give 4 * 240 = 960 high, and form
+                ' height 1024 gives Top = 512 - 480 = 32.
                 Me.VideoWindow.SetBounds(0, 0, Me.Width, Me.Height)
                 Dim iSize As Double, dNew As Size
                 Dim iMult As Single
                 iSize = 1
-                iMult = iSize + ((Me.ClientSize.Width - (Me.pLeft.Width + Me.RightEdge.Width) - Me.iOrigSize.Width) / Me.iOrigSize.Width)
+                iMult = iSize + ((Me.ClientSize.Width - Me.iOrigSize.Width) / Me.iOrigSize.Width)
                 dNew.Width = Me.ClientSize.Width
-                dNew.Height = CInt(iMult * Me.iOrigSize.Height + Me.TopLeftCorner.Height + Me.BottomLeftCorner.Height)
+                dNew.Height = CInt(iMult * Me.iOrigSize.Height)
                 Me.VideoWindow.ClientSize = dNew
                 Me.VideoWindow.Top = (Me.Height \ 2) - (Me.VideoWindow.ClientSize.Height \ 2)
             End If
