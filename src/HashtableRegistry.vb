@@ -1,5 +1,6 @@
 ''' <summary>
-''' Named tables of string entries. Table names are lowercased, so they match regardless of case.
+''' Named tables of string entries. Table names and entry keys are lowercased, so they match
+''' regardless of case.
 ''' </summary>
 Module HashtableRegistry
     Private htbKeys As New Dictionary(Of String, Hashtable)
