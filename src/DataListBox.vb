@@ -435,7 +435,7 @@ Partial Public NotInheritable Class DataListBox
             ' click below. mLastMShift is not reassigned during the Shift session.
             ' mLastShift..mFirstShift are the range's top and bottom, and mEndShifting is True
             ' while the range lies above the anchor.
-            If mBeginShifting AndAlso SettingsAccessor.GetSettings().GMultiSelect Then
+            If mBeginShifting AndAlso My.Settings.GMultiSelect Then
 
                 MouseBtn1Down = True
 

@@ -74,8 +74,8 @@ Module SkinManager
                 My.MyProject.Forms.frmVideo.ResetSkin()
             End If
             ' The settings are saved only after the skin has been applied.
-            SettingsAccessor.GetSettings.SkinFile = Tools.MainDIR(sSkinfile)                ' Update the user settings to reflect the new skin.
-            SettingsAccessor.GetSettings.Save()
+            My.Settings.SkinFile = Tools.MainDIR(sSkinfile)                ' Update the user settings to reflect the new skin.
+            My.Settings.Save()
         End If
     End Sub
 
@@ -198,10 +198,10 @@ Module SkinManager
                 ' Each toggle image is set only when its setting is on. When the setting is off,
                 ' the button keeps its current image, because this routine never sets an off
                 ' image.
-                If SettingsAccessor.GetSettings.EQWindow = True Then DirectCast(wndActive, frmPlayer).EqualizerButton.Image = PlayerBitmaps(8)
-                If SettingsAccessor.GetSettings.PLWindow = True Then DirectCast(wndActive, frmPlayer).PlaylistButton.Image = PlayerBitmaps(9)
-                If SettingsAccessor.GetSettings.MShuffle = True Then DirectCast(wndActive, frmPlayer).ShuffleButton.Image = PlayerBitmaps(10)
-                If SettingsAccessor.GetSettings.MLoop = True Then DirectCast(wndActive, frmPlayer).LoopButton.Image = PlayerBitmaps(11)
+                If My.Settings.EQWindow = True Then DirectCast(wndActive, frmPlayer).EqualizerButton.Image = PlayerBitmaps(8)
+                If My.Settings.PLWindow = True Then DirectCast(wndActive, frmPlayer).PlaylistButton.Image = PlayerBitmaps(9)
+                If My.Settings.MShuffle = True Then DirectCast(wndActive, frmPlayer).ShuffleButton.Image = PlayerBitmaps(10)
+                If My.Settings.MLoop = True Then DirectCast(wndActive, frmPlayer).LoopButton.Image = PlayerBitmaps(11)
                 If DirectCast(wndActive, frmPlayer).bPauseResume = True Then DirectCast(wndActive, frmPlayer).PauseButton.Image = PlayerBitmaps(4)
 
             Case StringResources.GetString(-1397162480)
@@ -256,7 +256,7 @@ Module SkinManager
 
                 ' The image is set only when the equalizer is enabled; otherwise the button keeps
                 ' its current image.
-                If SettingsAccessor.GetSettings.EQEnable = True Then DirectCast(wndActive, frmEQ).PEQEnable.Image = EqBitmaps(0)
+                If My.Settings.EQEnable = True Then DirectCast(wndActive, frmEQ).PEQEnable.Image = EqBitmaps(0)
 
                 ' The graph colour comes from ColorValues 15-17.
                 Graphix.DrawEQGraph(DirectCast(wndActive, frmEQ).PBGraph, My.MyProject.Forms.frmPlayer.cBassMod.GetEQBands(), Color.FromArgb(CType(ColorValues(15), Integer), CType(ColorValues(16), Integer), CType(ColorValues(17), Integer)))

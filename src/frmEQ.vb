@@ -73,20 +73,20 @@ Public Class frmEQ
         SkinManager.ApplyFormLayout(Me)
         SkinManager.ApplySkinToForm(Me)
 
-        Me.TbReverb.SetValue(SettingsAccessor.GetSettings().EQReverb)
-        Me.Tb80.SetValue(SettingsAccessor.GetSettings().EqualizerBand80Hz)
-        Me.Tb170.SetValue(SettingsAccessor.GetSettings().EqualizerBand170Hz)
-        Me.Tb310.SetValue(SettingsAccessor.GetSettings().EqualizerBand310Hz)
-        Me.Tb600.SetValue(SettingsAccessor.GetSettings().EqualizerBand600Hz)
-        Me.Tb1K.SetValue(SettingsAccessor.GetSettings().EqualizerBand1kHz)
-        Me.Tb3K.SetValue(SettingsAccessor.GetSettings().EqualizerBand3kHz)
-        Me.Tb6K.SetValue(SettingsAccessor.GetSettings().EqualizerBand6kHz)
-        Me.Tb12K.SetValue(SettingsAccessor.GetSettings().EqualizerBand12kHz)
-        Me.Tb14K.SetValue(SettingsAccessor.GetSettings().EqualizerBand14kHz)
-        Me.Tb16K.SetValue(SettingsAccessor.GetSettings().EqualizerBand16kHz)
+        Me.TbReverb.SetValue(My.Settings.EQReverb)
+        Me.Tb80.SetValue(My.Settings.EqualizerBand80Hz)
+        Me.Tb170.SetValue(My.Settings.EqualizerBand170Hz)
+        Me.Tb310.SetValue(My.Settings.EqualizerBand310Hz)
+        Me.Tb600.SetValue(My.Settings.EqualizerBand600Hz)
+        Me.Tb1K.SetValue(My.Settings.EqualizerBand1kHz)
+        Me.Tb3K.SetValue(My.Settings.EqualizerBand3kHz)
+        Me.Tb6K.SetValue(My.Settings.EqualizerBand6kHz)
+        Me.Tb12K.SetValue(My.Settings.EqualizerBand12kHz)
+        Me.Tb14K.SetValue(My.Settings.EqualizerBand14kHz)
+        Me.Tb16K.SetValue(My.Settings.EqualizerBand16kHz)
 
         ' EqBitmaps(0) marks the switch as on. No image marks it as off.
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             Me.PEQEnable.Image = SkinManager.EqBitmaps(0)
         Else
             Me.PEQEnable.Image = Nothing
@@ -112,8 +112,8 @@ Public Class frmEQ
             ' point. For example, grabbed at (5,5) and now at (8,6), the window moves by (3,1).
             Me.Location += e.Location - Me.loc
             ' The position is saved on every move event while the left button is held.
-            SettingsAccessor.GetSettings().EQLocation = Me.Location()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EQLocation = Me.Location()
+            My.Settings.Save()
 
         End If
 
@@ -151,9 +151,9 @@ Public Class frmEQ
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Toggles on mouse down rather than click, then saves before SetEQ reads the new
             ' state.
-            SettingsAccessor.GetSettings().EQEnable = Not SettingsAccessor.GetSettings().EQEnable
-            SettingsAccessor.GetSettings().Save()
-            If SettingsAccessor.GetSettings().EQEnable Then
+            My.Settings.EQEnable = Not My.Settings.EQEnable
+            My.Settings.Save()
+            If My.Settings.EQEnable Then
                 Me.PEQEnable.Image = SkinManager.EqBitmaps(0)
             Else
                 Me.PEQEnable.Image = Nothing
@@ -205,8 +205,8 @@ Public Class frmEQ
             Me.TbReverb.SetValue(0)
             My.MyProject.Forms.frmPlayer.cBassMod.SetEQBand(-1, CInt((Me.TbReverb.GetValue() - 20).ToString.Replace("-", Nothing)))
         End If
-        SettingsAccessor.GetSettings().EQReverb = Me.TbReverb.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EQReverb = Me.TbReverb.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -217,8 +217,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EQReverb = Me.TbReverb.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EQReverb = Me.TbReverb.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -226,7 +226,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
             ' The reverb slider runs 0 to 20, and its distance from 20 gives 20 at 0 and 0 at 20.
             ' This only updates the engine. Saving happens on release.
@@ -247,8 +247,8 @@ Public Class frmEQ
             bm.SetEQBand(0, Me.Tb80.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand80Hz = Me.Tb80.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand80Hz = Me.Tb80.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -257,8 +257,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand80Hz = Me.Tb80.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand80Hz = Me.Tb80.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -273,7 +273,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             ' The slider runs 0 to 24 with 12 in the middle, so the gain is value minus 12. For
             ' example, 0 gives -12, 12 gives 0 and 24 gives +12.
             BM.SetEQBand(0, Me.Tb80.GetValue() - 12)
@@ -296,8 +296,8 @@ Public Class frmEQ
             bm.SetEQBand(1, Me.Tb170.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand170Hz = Me.Tb170.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand170Hz = Me.Tb170.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -306,8 +306,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand170Hz = Me.Tb170.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand170Hz = Me.Tb170.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -317,7 +317,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(1, Me.Tb170.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -336,8 +336,8 @@ Public Class frmEQ
             bm.SetEQBand(2, Me.Tb310.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand310Hz = Me.Tb310.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand310Hz = Me.Tb310.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -346,8 +346,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand310Hz = Me.Tb310.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand310Hz = Me.Tb310.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -357,7 +357,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(2, Me.Tb310.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -376,8 +376,8 @@ Public Class frmEQ
             bm.SetEQBand(3, Me.Tb600.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand600Hz = Me.Tb600.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand600Hz = Me.Tb600.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -386,8 +386,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand600Hz = Me.Tb600.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand600Hz = Me.Tb600.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -397,7 +397,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(3, Me.Tb600.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -416,8 +416,8 @@ Public Class frmEQ
             bm.SetEQBand(4, Me.Tb1K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand1kHz = Me.Tb1K.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand1kHz = Me.Tb1K.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -426,8 +426,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand1kHz = Me.Tb1K.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand1kHz = Me.Tb1K.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -437,7 +437,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(4, Me.Tb1K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -456,8 +456,8 @@ Public Class frmEQ
             bm.SetEQBand(5, Me.Tb3K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand3kHz = Me.Tb3K.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand3kHz = Me.Tb3K.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -466,8 +466,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand3kHz = Me.Tb3K.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand3kHz = Me.Tb3K.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -477,7 +477,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(5, Me.Tb3K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -496,8 +496,8 @@ Public Class frmEQ
             bm.SetEQBand(6, Me.Tb6K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand6kHz = Me.Tb6K.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand6kHz = Me.Tb6K.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -506,8 +506,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand6kHz = Me.Tb6K.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand6kHz = Me.Tb6K.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -517,7 +517,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(6, Me.Tb6K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -536,8 +536,8 @@ Public Class frmEQ
             bm.SetEQBand(7, Me.Tb12K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand12kHz = Me.Tb12K.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand12kHz = Me.Tb12K.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -546,8 +546,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand12kHz = Me.Tb12K.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand12kHz = Me.Tb12K.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -557,7 +557,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(7, Me.Tb12K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -576,8 +576,8 @@ Public Class frmEQ
             bm.SetEQBand(8, Me.Tb14K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand14kHz = Me.Tb14K.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand14kHz = Me.Tb14K.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -586,8 +586,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand14kHz = Me.Tb14K.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand14kHz = Me.Tb14K.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -597,7 +597,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(8, Me.Tb14K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -616,8 +616,8 @@ Public Class frmEQ
             bm.SetEQBand(9, Me.Tb16K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
-            SettingsAccessor.GetSettings().EqualizerBand16kHz = Me.Tb16K.GetValue()
-            SettingsAccessor.GetSettings().Save()
+            My.Settings.EqualizerBand16kHz = Me.Tb16K.GetValue()
+            My.Settings.Save()
         End If
 
     End Sub
@@ -626,8 +626,8 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().EqualizerBand16kHz = Me.Tb16K.GetValue()
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.EqualizerBand16kHz = Me.Tb16K.GetValue()
+        My.Settings.Save()
 
     End Sub
 
@@ -637,7 +637,7 @@ Public Class frmEQ
 
         Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
 
-        If SettingsAccessor.GetSettings().EQEnable Then
+        If My.Settings.EQEnable Then
             BM.SetEQBand(9, Me.Tb16K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, BM.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
         End If
@@ -659,17 +659,17 @@ Public Class frmEQ
         ' Reverb uses band index -1 and bands 0 to 9 run from 80 Hz to 16 kHz. Every handler here
         ' must keep that same mapping. When EQ is off, bands 0 to 9 get 0, which is flat. IIf
         ' evaluates both branches every time, so the stored values are always read.
-        BM.SetEQBand(-1, IIf(SettingsAccessor.GetSettings().EQEnable, CInt((SettingsAccessor.GetSettings().EQReverb - 20).ToString.Replace("-", Nothing)), 20))
-        BM.SetEQBand(0, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand80Hz - 12, 0))
-        BM.SetEQBand(1, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand170Hz - 12, 0))
-        BM.SetEQBand(2, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand310Hz - 12, 0))
-        BM.SetEQBand(3, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand600Hz - 12, 0))
-        BM.SetEQBand(4, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand1kHz - 12, 0))
-        BM.SetEQBand(5, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand3kHz - 12, 0))
-        BM.SetEQBand(6, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand6kHz - 12, 0))
-        BM.SetEQBand(7, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand12kHz - 12, 0))
-        BM.SetEQBand(8, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand14kHz - 12, 0))
-        BM.SetEQBand(9, IIf(SettingsAccessor.GetSettings().EQEnable, SettingsAccessor.GetSettings().EqualizerBand16kHz - 12, 0))
+        BM.SetEQBand(-1, IIf(My.Settings.EQEnable, CInt((My.Settings.EQReverb - 20).ToString.Replace("-", Nothing)), 20))
+        BM.SetEQBand(0, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand80Hz - 12, 0))
+        BM.SetEQBand(1, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand170Hz - 12, 0))
+        BM.SetEQBand(2, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand310Hz - 12, 0))
+        BM.SetEQBand(3, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand600Hz - 12, 0))
+        BM.SetEQBand(4, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand1kHz - 12, 0))
+        BM.SetEQBand(5, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand3kHz - 12, 0))
+        BM.SetEQBand(6, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand6kHz - 12, 0))
+        BM.SetEQBand(7, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand12kHz - 12, 0))
+        BM.SetEQBand(8, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand14kHz - 12, 0))
+        BM.SetEQBand(9, IIf(My.Settings.EQEnable, My.Settings.EqualizerBand16kHz - 12, 0))
 
         ' Skin colour entries 15, 16 and 17 give red, green and blue for the curve. The same three
         ' are used in every redraw.

@@ -77,17 +77,17 @@ Public Class frmOptions
         AddHandler OscRadio.CheckedChanged, AddressOf chkChanged
 
         'Settings
-        OptionsTabs.SelectedIndex = SettingsAccessor.GetSettings().OTab
-        chkG_Minimize.Checked = SettingsAccessor.GetSettings().GMinimize
-        AutoScrollCheck.Checked = SettingsAccessor.GetSettings().GAutoScroll
-        AutoHighlightCheck.Checked = SettingsAccessor.GetSettings().GAutoHighlight
-        MultiselectCheck.Checked = SettingsAccessor.GetSettings().GMultiSelect
-        VideoCheck.Checked = SettingsAccessor.GetSettings().GVideo
-        CdDetectCheck.Checked = SettingsAccessor.GetSettings().GCDDetect
-        CdPlayCheck.Checked = SettingsAccessor.GetSettings().GCDPlay
-        CacheCheck.Checked = SettingsAccessor.GetSettings().GCache
-        chkG_Loop.Checked = SettingsAccessor.GetSettings().GLoop
-        MsnCheck.Checked = SettingsAccessor.GetSettings().GeneralMsn
+        OptionsTabs.SelectedIndex = My.Settings.OTab
+        chkG_Minimize.Checked = My.Settings.GMinimize
+        AutoScrollCheck.Checked = My.Settings.GAutoScroll
+        AutoHighlightCheck.Checked = My.Settings.GAutoHighlight
+        MultiselectCheck.Checked = My.Settings.GMultiSelect
+        VideoCheck.Checked = My.Settings.GVideo
+        CdDetectCheck.Checked = My.Settings.GCDDetect
+        CdPlayCheck.Checked = My.Settings.GCDPlay
+        CacheCheck.Checked = My.Settings.GCache
+        chkG_Loop.Checked = My.Settings.GLoop
+        MsnCheck.Checked = My.Settings.GeneralMsn
 
         With SkinList
             .Items.Clear()
@@ -97,7 +97,7 @@ Public Class frmOptions
                 oLVItem.SubItems.Add(SkinManager.SkinEntries(iOpt).Version)
                 ' The current skin is matched by full path without regard to case. It is
                 ' preselected and its index is recorded in m_iSkinIdx.
-                If StrComp(SkinManager.SkinEntries(iOpt).FullPath, DATools.Tools.MainDIR(SettingsAccessor.GetSettings().SkinFile), vbTextCompare) = 0 Then
+                If StrComp(SkinManager.SkinEntries(iOpt).FullPath, DATools.Tools.MainDIR(My.Settings.SkinFile), vbTextCompare) = 0 Then
                     oLVItem.Selected = True
                     m_iSkinIdx = iOpt
                     SkinLoadButton.Enabled = True
@@ -108,14 +108,14 @@ Public Class frmOptions
         End With
 
         'Folders
-        RecursiveCheck.Checked = SettingsAccessor.GetSettings().MRecursive
+        RecursiveCheck.Checked = My.Settings.MRecursive
 
         'Audio 
-        If Not SettingsAccessor.GetSettings().MAudioExt Is Nothing Then
-            If SettingsAccessor.GetSettings().MAudioExt.Length > 0 Then
+        If Not My.Settings.MAudioExt Is Nothing Then
+            If My.Settings.MAudioExt.Length > 0 Then
                 ' A stored list such as "MP3;Ogg" becomes the keys "mp3" and "ogg" with the value
                 ' "TRUE". An empty or missing list leaves the table empty.
-                iCount = SettingsAccessor.GetSettings().MAudioExt.Split(CChar(";"))
+                iCount = My.Settings.MAudioExt.Split(CChar(";"))
                 If Not iCount Is Nothing Then
                     For iOpt = 0 To iCount.Length - 1
                         HashtableRegistry.SetValue("AudioOptions", iCount(iOpt).ToLower, "TRUE")
@@ -124,9 +124,9 @@ Public Class frmOptions
             End If
         End If
         'Video
-        If Not SettingsAccessor.GetSettings().MVideoExt Is Nothing Then
-            If SettingsAccessor.GetSettings().MVideoExt.Length > 0 Then
-                iCount = SettingsAccessor.GetSettings().MVideoExt.Split(CChar(";"))
+        If Not My.Settings.MVideoExt Is Nothing Then
+            If My.Settings.MVideoExt.Length > 0 Then
+                iCount = My.Settings.MVideoExt.Split(CChar(";"))
                 If Not iCount Is Nothing Then
                     For iOpt = 0 To iCount.Length - 1
                         HashtableRegistry.SetValue("VideoOptions", iCount(iOpt).ToLower, "TRUE")
@@ -167,7 +167,7 @@ Public Class frmOptions
 
         ' Stored values 0 to 7 map to the radios in the order NoneRadio to OscRadio. Any other
         ' value leaves no radio checked.
-        Select Case SettingsAccessor.GetSettings().SSpecStyle
+        Select Case My.Settings.SSpecStyle
             Case 0
                 NoneRadio.Checked = True
             Case 1
@@ -233,8 +233,8 @@ Public Class frmOptions
     Private Sub tabOptions_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptionsTabs.SelectedIndexChanged
         On Error Resume Next
         ' Saved on every tab switch, so the dialog reopens on the last tab even after Cancel.
-        SettingsAccessor.GetSettings().OTab = OptionsTabs.SelectedIndex
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.OTab = OptionsTabs.SelectedIndex
+        My.Settings.Save()
     End Sub
     Private Sub chkG_CDDetect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CdDetectCheck.CheckedChanged
         On Error Resume Next
@@ -258,53 +258,53 @@ Public Class frmOptions
 
         On Error Resume Next
 
-        SettingsAccessor.GetSettings().GMinimize = chkG_Minimize.Checked
-        SettingsAccessor.GetSettings().GAutoScroll = AutoScrollCheck.Checked
-        SettingsAccessor.GetSettings().GAutoHighlight = AutoHighlightCheck.Checked
-        SettingsAccessor.GetSettings().GMultiSelect = MultiselectCheck.Checked
-        SettingsAccessor.GetSettings().GVideo = VideoCheck.Checked
-        SettingsAccessor.GetSettings().GCDDetect = CdDetectCheck.Checked
-        SettingsAccessor.GetSettings().GCDPlay = CdPlayCheck.Checked
-        SettingsAccessor.GetSettings().GCache = CacheCheck.Checked
-        SettingsAccessor.GetSettings().GLoop = chkG_Loop.Checked
-        SettingsAccessor.GetSettings().GeneralMsn = MsnCheck.Checked
+        My.Settings.GMinimize = chkG_Minimize.Checked
+        My.Settings.GAutoScroll = AutoScrollCheck.Checked
+        My.Settings.GAutoHighlight = AutoHighlightCheck.Checked
+        My.Settings.GMultiSelect = MultiselectCheck.Checked
+        My.Settings.GVideo = VideoCheck.Checked
+        My.Settings.GCDDetect = CdDetectCheck.Checked
+        My.Settings.GCDPlay = CdPlayCheck.Checked
+        My.Settings.GCache = CacheCheck.Checked
+        My.Settings.GLoop = chkG_Loop.Checked
+        My.Settings.GeneralMsn = MsnCheck.Checked
 
-        SettingsAccessor.GetSettings().MRecursive = RecursiveCheck.Checked
+        My.Settings.MRecursive = RecursiveCheck.Checked
         Dim sCount As String = HashtableRegistry.GetValuesText("AudioOptions")
         If Not sCount Is Nothing Then
             If sCount.Length > 0 Then
                 ' The table text comes back separated by spaces and is stored separated by
                 ' semicolons, so "mp3 ogg" is stored as "mp3;ogg". An empty result is stored as
                 ' Nothing instead of "".
-                SettingsAccessor.GetSettings().MAudioExt = sCount.Replace(CChar(" "), CChar(";"))
+                My.Settings.MAudioExt = sCount.Replace(CChar(" "), CChar(";"))
             Else
-                SettingsAccessor.GetSettings().MAudioExt = Nothing
+                My.Settings.MAudioExt = Nothing
             End If
         Else
-            SettingsAccessor.GetSettings().MAudioExt = Nothing
+            My.Settings.MAudioExt = Nothing
         End If
         sCount = HashtableRegistry.GetValuesText("VideoOptions")
         If Not sCount Is Nothing Then
             If sCount.Length > 0 Then
-                SettingsAccessor.GetSettings().MVideoExt = sCount.Replace(CChar(" "), CChar(";"))
+                My.Settings.MVideoExt = sCount.Replace(CChar(" "), CChar(";"))
             Else
-                SettingsAccessor.GetSettings().MVideoExt = Nothing
+                My.Settings.MVideoExt = Nothing
             End If
         Else
-            SettingsAccessor.GetSettings().MVideoExt = Nothing
+            My.Settings.MVideoExt = Nothing
         End If
 
         ' If no radio is checked, SSpecStyle keeps its previous value.
-        If NoneRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 0
-        If DefaultRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 1
-        If DotsRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 2
-        If SolidRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 3
-        If CirclesRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 4
-        If SpectrumRadio1.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 5
-        If SpectrumRadio2.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 6
-        If OscRadio.Checked Then SettingsAccessor.GetSettings().SSpecStyle = 7
+        If NoneRadio.Checked Then My.Settings.SSpecStyle = 0
+        If DefaultRadio.Checked Then My.Settings.SSpecStyle = 1
+        If DotsRadio.Checked Then My.Settings.SSpecStyle = 2
+        If SolidRadio.Checked Then My.Settings.SSpecStyle = 3
+        If CirclesRadio.Checked Then My.Settings.SSpecStyle = 4
+        If SpectrumRadio1.Checked Then My.Settings.SSpecStyle = 5
+        If SpectrumRadio2.Checked Then My.Settings.SSpecStyle = 6
+        If OscRadio.Checked Then My.Settings.SSpecStyle = 7
 
-        SettingsAccessor.GetSettings().Save()
+        My.Settings.Save()
 
     End Sub
 
@@ -339,7 +339,7 @@ Public Class frmOptions
                 Dim sFile As String = .FullPath
                 ' Nothing is applied when the chosen skin is already the current one (compared
                 ' without regard to case) or when its file no longer exists.
-                If Not StrComp(sFile, DATools.Tools.MainDIR(SettingsAccessor.GetSettings().SkinFile), vbTextCompare) = 0 Then
+                If Not StrComp(sFile, DATools.Tools.MainDIR(My.Settings.SkinFile), vbTextCompare) = 0 Then
                     If DATools.Tools.FileOrDirExists(sFile) Then
                         SkinManager.ApplySkin(sFile)
                     End If
@@ -454,7 +454,7 @@ Public Class frmOptions
 
         With PluginOpenDialog
             .Title = My.Resources.ntfrmD2
-            .InitialDirectory = DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFolder)
+            .InitialDirectory = DATools.Tools.MainDIR(My.Settings.MPluginFolder)
             .FileName = Nothing
 
             If .ShowDialog(Me) = DialogResult.OK Then
@@ -464,8 +464,8 @@ Public Class frmOptions
                     ' LoadPlugin returns -1 on failure. On success the plugin's folder is
                     ' remembered as the start folder for the next open dialog.
                     If iIdx > -1 Then
-                        SettingsAccessor.GetSettings().MPluginFolder = DATools.Tools.MainDIR(DATools.Tools.NoFile(sFilePath, False))
-                        SettingsAccessor.GetSettings().Save()
+                        My.Settings.MPluginFolder = DATools.Tools.MainDIR(DATools.Tools.NoFile(sFilePath, False))
+                        My.Settings.Save()
                         PluginList.Items.Add(frmPlayer.cBassMod.PluginsInfo.Names(iIdx) & " (" & frmPlayer.cBassMod.PluginsInfo.Version(iIdx) & ")", 0)
                         If PluginList.Items.Count > 0 Then
                             PluginClearButton.Enabled = True
@@ -486,7 +486,7 @@ Public Class frmOptions
         ' The row position in PluginList is used as the index into MPluginFiles, so the list must
         ' stay in the same order as that setting or the wrong plugin gets freed. The list row is
         ' removed only when FreePlugin reports success.
-        If frmPlayer.cBassMod.FreePlugin(DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFiles.Item(iIdx))) Then
+        If frmPlayer.cBassMod.FreePlugin(DATools.Tools.MainDIR(My.Settings.MPluginFiles.Item(iIdx))) Then
             PluginList.Items.RemoveAt(iIdx)
         End If
 
@@ -503,8 +503,8 @@ Public Class frmOptions
         Dim iIdx As Integer
         ' Walks backwards so each RemoveAt leaves the lower, still unvisited rows at their
         ' positions. A plugin that fails to free keeps its row.
-        For iIdx = SettingsAccessor.GetSettings().MPluginFiles.Count - 1 To 0 Step -1
-            If frmPlayer.cBassMod.FreePlugin(DATools.Tools.MainDIR(SettingsAccessor.GetSettings().MPluginFiles.Item(iIdx))) Then
+        For iIdx = My.Settings.MPluginFiles.Count - 1 To 0 Step -1
+            If frmPlayer.cBassMod.FreePlugin(DATools.Tools.MainDIR(My.Settings.MPluginFiles.Item(iIdx))) Then
                 PluginList.Items.RemoveAt(iIdx)
             End If
         Next

@@ -167,8 +167,8 @@ Public Class frmVideo
                 Me.ClientSize = dNew
                 dSkinSize = dNew
 
-                SettingsAccessor.GetSettings.VLocation = Me.Location
-                SettingsAccessor.GetSettings.Save()
+                My.Settings.VLocation = Me.Location
+                My.Settings.Save()
             Else
                 ' Fullscreen: the video spans the full width, keeps the aspect-derived height, and
                 ' is centred vertically. The skin edges are hidden, so neither they nor the corners
@@ -260,8 +260,8 @@ Public Class frmVideo
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Location = CType(Me.Location + (e.Location - Me.mOPos), Point)
-            SettingsAccessor.GetSettings.VLocation = Me.Location
-            SettingsAccessor.GetSettings.Save()
+            My.Settings.VLocation = Me.Location
+            My.Settings.Save()
         End If
     End Sub
 
@@ -276,8 +276,8 @@ Public Class frmVideo
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Location = CType(Me.Location + (e.Location - Me.mOPos), Point)
-            SettingsAccessor.GetSettings.VLocation = Me.Location
-            SettingsAccessor.GetSettings.Save()
+            My.Settings.VLocation = Me.Location
+            My.Settings.Save()
         End If
     End Sub
 
@@ -292,8 +292,8 @@ Public Class frmVideo
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Location = CType(Me.Location + (e.Location - Me.mOPos), Point)
-            SettingsAccessor.GetSettings.VLocation = Me.Location
-            SettingsAccessor.GetSettings.Save()
+            My.Settings.VLocation = Me.Location
+            My.Settings.Save()
         End If
     End Sub
 #End Region

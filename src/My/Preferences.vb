@@ -56,12 +56,3 @@ Partial Friend NotInheritable Class MySettings
     End Sub
 End Class
 End Namespace
-
-<Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
- Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
-Friend Module SettingsAccessor
-    
-    Friend Function GetSettings() As My.MySettings
-        Return My.MySettings.Default
-    End Function
-End Module
