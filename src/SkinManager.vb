@@ -63,15 +63,15 @@ Module SkinManager
 
         If Tools.FileOrDirExists(sSkinfile) = True Then
             LoadSkinBitmaps(sSkinfile)  ' Update the global arrays
-            My.MyProject.Forms.frmPlayer.ResetSkin()
-            If My.MyProject.Forms.frmPlaylist.Visible = True Then
-                My.MyProject.Forms.frmPlaylist.ResetSkin()
+            My.Forms.frmPlayer.ResetSkin()
+            If My.Forms.frmPlaylist.Visible = True Then
+                My.Forms.frmPlaylist.ResetSkin()
             End If
-            If My.MyProject.Forms.frmEQ.Visible = True Then
-                My.MyProject.Forms.frmEQ.ResetSkin()
+            If My.Forms.frmEQ.Visible = True Then
+                My.Forms.frmEQ.ResetSkin()
             End If
-            If My.MyProject.Forms.frmVideo.Visible = True Then
-                My.MyProject.Forms.frmVideo.ResetSkin()
+            If My.Forms.frmVideo.Visible = True Then
+                My.Forms.frmVideo.ResetSkin()
             End If
             ' The settings are saved only after the skin has been applied.
             My.Settings.SkinFile = Tools.MainDIR(sSkinfile)                ' Update the user settings to reflect the new skin.
@@ -259,7 +259,7 @@ Module SkinManager
                 If My.Settings.EQEnable = True Then DirectCast(wndActive, frmEQ).PEQEnable.Image = EqBitmaps(0)
 
                 ' The graph colour comes from ColorValues 15-17.
-                Graphix.DrawEQGraph(DirectCast(wndActive, frmEQ).PBGraph, My.MyProject.Forms.frmPlayer.cBassMod.GetEQBands(), Color.FromArgb(CType(ColorValues(15), Integer), CType(ColorValues(16), Integer), CType(ColorValues(17), Integer)))
+                Graphix.DrawEQGraph(DirectCast(wndActive, frmEQ).PBGraph, My.Forms.frmPlayer.cBassMod.GetEQBands(), Color.FromArgb(CType(ColorValues(15), Integer), CType(ColorValues(16), Integer), CType(ColorValues(17), Integer)))
 
             Case StringResources.GetString(-1397177536)
                 ' The title background comes from ColorValues 9-11 and its text colour from 12-14.

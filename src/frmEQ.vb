@@ -24,7 +24,7 @@ Public Class frmEQ
                     HelpMenuHelper.ShowHelpTopic(Me, 1)
                 Case Keys.O + Keys.Control
                     ' The open dialog is shown owned by the main form, and only when it is hidden.
-                    If My.MyProject.Forms.frmOptions.Visible = False Then My.MyProject.Forms.frmOptions.Show(My.MyProject.Forms.frmPlayer)
+                    If My.Forms.frmOptions.Visible = False Then My.Forms.frmOptions.Show(My.Forms.frmPlayer)
                 Case Keys.F4 + Keys.Alt
                     Application.Exit()
                     ' Returns False here without calling the base handler.
@@ -51,7 +51,7 @@ Public Class frmEQ
             ' bCloseOnce limits EQSwitch(True) to one call per load, even if FormClosing fires
             ' more than once. frmEQ_Load resets it.
             If Me.bCloseOnce = False Then
-                My.MyProject.Forms.frmPlayer.EQSwitch(True)
+                My.Forms.frmPlayer.EQSwitch(True)
                 Me.bCloseOnce = True
             End If
 
@@ -169,12 +169,12 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim frm As frmPresets = My.MyProject.Forms.frmPresets
+        Dim frm As frmPresets = My.Forms.frmPresets
 
         ' Show is called only while the presets form is hidden. It is owned by the main form, like
         ' the open dialog.
         If frm.Visible = False Then
-            frm.Show(My.MyProject.Forms.frmPlayer)
+            frm.Show(My.Forms.frmPlayer)
         End If
         frm = Nothing
 
@@ -203,7 +203,7 @@ Public Class frmEQ
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Double click resets reverb to 0, which sends 20 to the engine.
             Me.TbReverb.SetValue(0)
-            My.MyProject.Forms.frmPlayer.cBassMod.SetEQBand(-1, CInt((Me.TbReverb.GetValue() - 20).ToString.Replace("-", Nothing)))
+            My.Forms.frmPlayer.cBassMod.SetEQBand(-1, CInt((Me.TbReverb.GetValue() - 20).ToString.Replace("-", Nothing)))
         End If
         My.Settings.EQReverb = Me.TbReverb.GetValue()
         My.Settings.Save()
@@ -227,7 +227,7 @@ Public Class frmEQ
         On Error Resume Next
 
         If My.Settings.EQEnable Then
-            Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
             ' The reverb slider runs 0 to 20, and its distance from 20 gives 20 at 0 and 0 at 20.
             ' This only updates the engine. Saving happens on release.
             BM.SetEQBand(-1, CInt((Me.TbReverb.GetValue() - 20).ToString.Replace("-", Nothing)))
@@ -243,7 +243,7 @@ Public Class frmEQ
             ' Double click resets the band to 12, which is 0 dB. The value is saved at once
             ' because no release event follows.
             Me.Tb80.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(0, Me.Tb80.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -271,7 +271,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             ' The slider runs 0 to 24 with 12 in the middle, so the gain is value minus 12. For
@@ -292,7 +292,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb170.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(1, Me.Tb170.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -315,7 +315,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(1, Me.Tb170.GetValue() - 12)
@@ -332,7 +332,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb310.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(2, Me.Tb310.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -355,7 +355,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(2, Me.Tb310.GetValue() - 12)
@@ -372,7 +372,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb600.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(3, Me.Tb600.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -395,7 +395,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(3, Me.Tb600.GetValue() - 12)
@@ -412,7 +412,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb1K.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(4, Me.Tb1K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -435,7 +435,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(4, Me.Tb1K.GetValue() - 12)
@@ -452,7 +452,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb3K.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(5, Me.Tb3K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -475,7 +475,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(5, Me.Tb3K.GetValue() - 12)
@@ -492,7 +492,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb6K.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(6, Me.Tb6K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -515,7 +515,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(6, Me.Tb6K.GetValue() - 12)
@@ -532,7 +532,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb12K.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(7, Me.Tb12K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -555,7 +555,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(7, Me.Tb12K.GetValue() - 12)
@@ -572,7 +572,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb14K.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(8, Me.Tb14K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -595,7 +595,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(8, Me.Tb14K.GetValue() - 12)
@@ -612,7 +612,7 @@ Public Class frmEQ
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Tb16K.SetValue(12)
-            Dim bm As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+            Dim bm As CdPlayer = My.Forms.frmPlayer.cBassMod
             bm.SetEQBand(9, Me.Tb16K.GetValue() - 12)
             DAGraphix.Graphix.DrawEQGraph(Me.PBGraph, bm.GetEQBands(), Color.FromArgb(CInt(SkinManager.ColorValues(15)), CInt(SkinManager.ColorValues(16)), CInt(SkinManager.ColorValues(17))))
             bm = Nothing
@@ -635,7 +635,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         If My.Settings.EQEnable Then
             BM.SetEQBand(9, Me.Tb16K.GetValue() - 12)
@@ -654,7 +654,7 @@ Public Class frmEQ
 
         On Error Resume Next
 
-        Dim BM As CdPlayer = My.MyProject.Forms.frmPlayer.cBassMod
+        Dim BM As CdPlayer = My.Forms.frmPlayer.cBassMod
 
         ' Reverb uses band index -1 and bands 0 to 9 run from 80 Hz to 16 kHz. Every handler here
         ' must keep that same mapping. When EQ is off, bands 0 to 9 get 0, which is flat. IIf
