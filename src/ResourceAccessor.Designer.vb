@@ -38,117 +38,117 @@ Friend Module ResourceAccessor
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage02() As System.Drawing.Bitmap
+    Friend Function GetAboutImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BOX_BLUEPRINT", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage03() As System.Drawing.Bitmap
+    Friend Function GetEjectImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BOX_PAPER", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage04() As System.Drawing.Bitmap
+    Friend Function GetCloseImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BOX_WOOD", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage05() As System.Drawing.Bitmap
+    Friend Function GetHelpContentsImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_INNER_BLUEPRINT", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage06() As System.Drawing.Bitmap
+    Friend Function GetEqualizerImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_INNER_DISPLAY", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage07() As System.Drawing.Bitmap
+    Friend Function GetHelpImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_INNER_HOME", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage08() As System.Drawing.Bitmap
+    Friend Function GetOkImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_INNER_PAPER", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage09() As System.Drawing.Bitmap
+    Friend Function GetOptionsImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_INNER_WOOD", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage10() As System.Drawing.Bitmap
+    Friend Function GetPlaylistImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_INNER_WOOD_DMS", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage11() As System.Drawing.Bitmap
+    Friend Function GetHelpIndexImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_INNER_WOOD_WHITE", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage12() As System.Drawing.Bitmap
+    Friend Function GetSkinsImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_MS_BOX", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage13() As System.Drawing.Bitmap
+    Friend Function GetSkinImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_MS_INNER", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage14() As System.Drawing.Bitmap
+    Friend Function GetRemoveAllImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_PXP_BOX", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage15() As System.Drawing.Bitmap
+    Friend Function GetSortByTimeImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_PXP_INNER", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage16() As System.Drawing.Bitmap
+    Friend Function GetSortByTitleImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BG_WIN95_X", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage17() As System.Drawing.Bitmap
+    Friend Function GetRemoveDeadImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BG_WIN98", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage18() As System.Drawing.Bitmap
+    Friend Function GetAddFilesImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BG_WINAMP", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage19() As System.Drawing.Bitmap
+    Friend Function GetAddFolderImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BG_WMP", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage20() As System.Drawing.Bitmap
+    Friend Function GetLoadListImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BG_WMP9", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage21() As System.Drawing.Bitmap
+    Friend Function GetNewListImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_BG_XP", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage22() As System.Drawing.Bitmap
+    Friend Function GetRandomImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_FX_CHROME", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage23() As System.Drawing.Bitmap
+    Friend Function GetSaveListImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_FX_GEM", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetImage24() As System.Drawing.Bitmap
+    Friend Function GetRemoveSelectedImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("PATTERN_FX_GEM2", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function

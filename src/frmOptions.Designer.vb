@@ -146,7 +146,7 @@ Partial Class frmOptions
         'OkButton
         '
         Me.OkButton.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.OkButton.Image = CType(ResourceAccessor.GetImage08(), System.Drawing.Image)
+        Me.OkButton.Image = ResourceAccessor.GetOkImage()
         Me.OkButton.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.OkButton.Location = New System.Drawing.Point(75, 3)
         Me.OkButton.Name = "cmdOK"
@@ -159,7 +159,7 @@ Partial Class frmOptions
         'CancelCommand
         '
         Me.CancelCommand.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CancelCommand.Image = CType(ResourceAccessor.GetImage04(), System.Drawing.Image)
+        Me.CancelCommand.Image = ResourceAccessor.GetCloseImage()
         Me.CancelCommand.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.CancelCommand.Location = New System.Drawing.Point(147, 3)
         Me.CancelCommand.Name = "cmdCancel"

@@ -224,7 +224,7 @@ Public Class frmPlayer
 
         Call HelpMenuHelper.AddMenuItem(TrayMenu, Nothing, AddressOf mnuTray_ItemClick, StringResources.GetString(-1397163502), StringResources.GetString(-1397163508), Nothing, False, False, Shortcut.None)
         Call HelpMenuHelper.AddMenuItem(TrayMenu, Nothing, AddressOf mnuTray_ItemClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397165705), Nothing, True, False, Shortcut.None)
-        Call HelpMenuHelper.AddMenuItem(TrayMenu, Nothing, AddressOf mnuTray_ItemClick, StringResources.GetString(-1397163516), StringResources.GetString(-1397163407), ResourceAccessor.GetImage04(), True, False, Shortcut.None)
+        Call HelpMenuHelper.AddMenuItem(TrayMenu, Nothing, AddressOf mnuTray_ItemClick, StringResources.GetString(-1397163516), StringResources.GetString(-1397163407), ResourceAccessor.GetCloseImage(), True, False, Shortcut.None)
     End Sub
 
     Private Sub pTitle_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitlePanel.MouseDown
@@ -487,27 +487,27 @@ Public Class frmPlayer
     Private Sub ResetMenuBar()
         On Error Resume Next
         Dim i As Integer
-        Dim tsmi As ToolStripMenuItem = HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163749), StringResources.GetString(-1397163508), ResourceAccessor.GetImage07(), False, False, Shortcut.None)
-        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397165021), StringResources.GetString(-1397163508), ResourceAccessor.GetImage05(), False, False, Shortcut.F1)
-        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397164930), StringResources.GetString(-1397165705), ResourceAccessor.GetImage11(), True, False, Shortcut.ShiftF1)
+        Dim tsmi As ToolStripMenuItem = HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163749), StringResources.GetString(-1397163508), ResourceAccessor.GetHelpImage(), False, False, Shortcut.None)
+        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397165021), StringResources.GetString(-1397163508), ResourceAccessor.GetHelpContentsImage(), False, False, Shortcut.F1)
+        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397164930), StringResources.GetString(-1397165705), ResourceAccessor.GetHelpIndexImage(), True, False, Shortcut.ShiftF1)
         Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397163407), Nothing, True, False, Shortcut.None)
-        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397168250), StringResources.GetString(-1397163760), ResourceAccessor.GetImage02(), True, False, Shortcut.None)
+        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397168250), StringResources.GetString(-1397163760), ResourceAccessor.GetAboutImage(), True, False, Shortcut.None)
         Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397165705), Nothing, True, False, Shortcut.None)
-        Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397167354), StringResources.GetString(-1397163407), ResourceAccessor.GetImage06(), True, My.Settings.EQWindow, Shortcut.None)
-        Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397164757), StringResources.GetString(-1397163760), ResourceAccessor.GetImage10(), True, My.Settings.PLWindow, Shortcut.None)
+        Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397167354), StringResources.GetString(-1397163407), ResourceAccessor.GetEqualizerImage(), True, My.Settings.EQWindow, Shortcut.None)
+        Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397164757), StringResources.GetString(-1397163760), ResourceAccessor.GetPlaylistImage(), True, My.Settings.PLWindow, Shortcut.None)
         Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397163768), Nothing, True, False, Shortcut.None)
-        tsmi = HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163776), StringResources.GetString(-1397163651), ResourceAccessor.GetImage12(), True, False, Shortcut.None)
+        tsmi = HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163776), StringResources.GetString(-1397163651), ResourceAccessor.GetSkinsImage(), True, False, Shortcut.None)
         For i = 0 To SkinManager.SkinEntries.Count - 1
             Dim sTemp As SkinManager.SkinEntry = SkinManager.SkinEntries(i)
             ' The tag is the index into SkinEntries. ChangeSkinMenu reads it back with CInt, so
             ' menu order and list order must match.
-            Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf ChangeSkinMenu, sTemp.Name, i.ToString, ResourceAccessor.GetImage13(), IIf(i = 0, False, True), IIf(StrComp(sTemp.FullPath, DATools.Tools.MainDIR(My.Settings.SkinFile), CompareMethod.Text) = 0, True, False), Shortcut.None)
+            Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf ChangeSkinMenu, sTemp.Name, i.ToString, ResourceAccessor.GetSkinImage(), IIf(i = 0, False, True), IIf(StrComp(sTemp.FullPath, DATools.Tools.MainDIR(My.Settings.SkinFile), CompareMethod.Text) = 0, True, False), Shortcut.None)
         Next
         ' With no skins found, the skin submenu is still added but disabled.
         If SkinManager.SkinEntries.Count = 0 Then tsmi.Enabled = False
-        Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163659), StringResources.GetString(-1397163673), ResourceAccessor.GetImage09(), True, False, Shortcut.CtrlO)
+        Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163659), StringResources.GetString(-1397163673), ResourceAccessor.GetOptionsImage(), True, False, Shortcut.CtrlO)
         Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397163681), Nothing, True, False, Shortcut.None)
-        Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163516), StringResources.GetString(-1397163689), ResourceAccessor.GetImage04(), True, False, Shortcut.AltF4)
+        Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163516), StringResources.GetString(-1397163689), ResourceAccessor.GetCloseImage(), True, False, Shortcut.AltF4)
     End Sub
 
     Public Sub ClearDisplay()
@@ -861,7 +861,7 @@ Public Class frmPlayer
                 ' Each eject entry carries its tCD index as the tag. PlayerPriorityMenu passes
                 ' that tag to SetPriority, just as the left click passes -1.
                 sText = "Eject " + tCD(x).DrivePath.Replace("\", Nothing) + " Drive" & IIf(cBassMod.IsLoadedDevice(x), StringResources.GetString(-1397163596), StringResources.GetString(-1397163618))
-                Call HelpMenuHelper.AddMenuItem(EjectMenu, Nothing, AddressOf PlayerPriorityMenu, sText, CStr(x), ResourceAccessor.GetImage03(), IIf(x = 0, False, True), False, Shortcut.None)
+                Call HelpMenuHelper.AddMenuItem(EjectMenu, Nothing, AddressOf PlayerPriorityMenu, sText, CStr(x), ResourceAccessor.GetEjectImage(), IIf(x = 0, False, True), False, Shortcut.None)
             Next
             EjectMenu.Show(Me, Me.PointToClient(Cursor.Position))
         End If

@@ -136,14 +136,14 @@ Partial Class frmPlaylist
         '
         'itm_A_Files
         '
-        Me.itm_A_Files.Image = ResourceAccessor.GetImage18()
+        Me.itm_A_Files.Image = ResourceAccessor.GetAddFilesImage()
         Me.itm_A_Files.Name = StringResources.GetString(-1397164002)
         Me.itm_A_Files.Size = New System.Drawing.Size(129, 22)
         Me.itm_A_Files.Text = StringResources.GetString(-1397164020)
         '
         'itm_A_Folders
         '
-        Me.itm_A_Folders.Image = ResourceAccessor.GetImage19()
+        Me.itm_A_Folders.Image = ResourceAccessor.GetAddFolderImage()
         Me.itm_A_Folders.Name = StringResources.GetString(-1397163917)
         Me.itm_A_Folders.Size = New System.Drawing.Size(129, 22)
         Me.itm_A_Folders.Text = StringResources.GetString(-1397163929)
@@ -174,7 +174,7 @@ Partial Class frmPlaylist
         '
         'itm_L_New
         '
-        Me.itm_L_New.Image = ResourceAccessor.GetImage21()
+        Me.itm_L_New.Image = ResourceAccessor.GetNewListImage()
         Me.itm_L_New.Name = StringResources.GetString(-1397163792)
         Me.itm_L_New.Size = New System.Drawing.Size(100, 22)
         Me.itm_L_New.Text = StringResources.GetString(-1397163808)
@@ -186,14 +186,14 @@ Partial Class frmPlaylist
         '
         'itm_L_Load
         '
-        Me.itm_L_Load.Image = ResourceAccessor.GetImage20()
+        Me.itm_L_Load.Image = ResourceAccessor.GetLoadListImage()
         Me.itm_L_Load.Name = StringResources.GetString(-1397163827)
         Me.itm_L_Load.Size = New System.Drawing.Size(100, 22)
         Me.itm_L_Load.Text = StringResources.GetString(-1397166389)
         '
         'itm_L_Save
         '
-        Me.itm_L_Save.Image = ResourceAccessor.GetImage23()
+        Me.itm_L_Save.Image = ResourceAccessor.GetSaveListImage()
         Me.itm_L_Save.Name = StringResources.GetString(-1397162180)
         Me.itm_L_Save.Size = New System.Drawing.Size(100, 22)
         Me.itm_L_Save.Text = StringResources.GetString(-1397162205)

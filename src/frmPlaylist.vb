@@ -93,18 +93,18 @@ Public Class frmPlaylist
         On Error Resume Next
         bResizing = False
         SkinManager.ApplyFormLayout(Me)
-        HelpMenuHelper.AddMenuItem(mnuAdd, Nothing, AddressOf AddOnClick, StringResources.GetString(-1397164020), StringResources.GetString(-1397163508), ResourceAccessor.GetImage18(), False, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuAdd, Nothing, AddressOf AddOnClick, StringResources.GetString(-1397162490), StringResources.GetString(-1397165705), ResourceAccessor.GetImage19(), True, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuRemove, Nothing, AddressOf RemoveOnClick, StringResources.GetString(-1397163857), StringResources.GetString(-1397163508), ResourceAccessor.GetImage24(), False, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuRemove, Nothing, AddressOf RemoveOnClick, StringResources.GetString(-1397162390), StringResources.GetString(-1397165705), ResourceAccessor.GetImage17(), True, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuRemove, Nothing, AddressOf RemoveOnClick, StringResources.GetString(-1397163896), StringResources.GetString(-1397163407), ResourceAccessor.GetImage14(), True, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuSort, Nothing, AddressOf SortOnClick, StringResources.GetString(-1397162393), StringResources.GetString(-1397163508), ResourceAccessor.GetImage16(), False, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuSort, Nothing, AddressOf SortOnClick, StringResources.GetString(-1397162416), StringResources.GetString(-1397165705), ResourceAccessor.GetImage15(), True, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuSort, Nothing, AddressOf SortOnClick, StringResources.GetString(-1397162135), StringResources.GetString(-1397163407), ResourceAccessor.GetImage22(), True, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuList, Nothing, AddressOf ListOnClick, StringResources.GetString(-1397163808), StringResources.GetString(-1397163508), ResourceAccessor.GetImage21(), False, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuAdd, Nothing, AddressOf AddOnClick, StringResources.GetString(-1397164020), StringResources.GetString(-1397163508), ResourceAccessor.GetAddFilesImage(), False, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuAdd, Nothing, AddressOf AddOnClick, StringResources.GetString(-1397162490), StringResources.GetString(-1397165705), ResourceAccessor.GetAddFolderImage(), True, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuRemove, Nothing, AddressOf RemoveOnClick, StringResources.GetString(-1397163857), StringResources.GetString(-1397163508), ResourceAccessor.GetRemoveSelectedImage(), False, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuRemove, Nothing, AddressOf RemoveOnClick, StringResources.GetString(-1397162390), StringResources.GetString(-1397165705), ResourceAccessor.GetRemoveDeadImage(), True, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuRemove, Nothing, AddressOf RemoveOnClick, StringResources.GetString(-1397163896), StringResources.GetString(-1397163407), ResourceAccessor.GetRemoveAllImage(), True, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuSort, Nothing, AddressOf SortOnClick, StringResources.GetString(-1397162393), StringResources.GetString(-1397163508), ResourceAccessor.GetSortByTitleImage(), False, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuSort, Nothing, AddressOf SortOnClick, StringResources.GetString(-1397162416), StringResources.GetString(-1397165705), ResourceAccessor.GetSortByTimeImage(), True, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuSort, Nothing, AddressOf SortOnClick, StringResources.GetString(-1397162135), StringResources.GetString(-1397163407), ResourceAccessor.GetRandomImage(), True, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuList, Nothing, AddressOf ListOnClick, StringResources.GetString(-1397163808), StringResources.GetString(-1397163508), ResourceAccessor.GetNewListImage(), False, False, Shortcut.None)
         HelpMenuHelper.AddMenuItem(mnuList, Nothing, AddressOf ListOnClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397165705), Nothing, True, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuList, Nothing, AddressOf ListOnClick, StringResources.GetString(-1397166389), StringResources.GetString(-1397163407), ResourceAccessor.GetImage20(), True, False, Shortcut.None)
-        HelpMenuHelper.AddMenuItem(mnuList, Nothing, AddressOf ListOnClick, StringResources.GetString(-1397162205), StringResources.GetString(-1397163760), ResourceAccessor.GetImage23(), True, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuList, Nothing, AddressOf ListOnClick, StringResources.GetString(-1397166389), StringResources.GetString(-1397163407), ResourceAccessor.GetLoadListImage(), True, False, Shortcut.None)
+        HelpMenuHelper.AddMenuItem(mnuList, Nothing, AddressOf ListOnClick, StringResources.GetString(-1397162205), StringResources.GetString(-1397163760), ResourceAccessor.GetSaveListImage(), True, False, Shortcut.None)
 
         ' Positions the skin pieces before images are applied. It does nothing unless the form is
         ' Visible and not resizing.

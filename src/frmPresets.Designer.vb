@@ -50,7 +50,7 @@ Partial Class frmPresets
 		'
 		Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
 		Me.cmdCancel.Dock = System.Windows.Forms.DockStyle.Fill
-		Me.cmdCancel.Image = ResourceAccessor.GetImage04()
+		Me.cmdCancel.Image = ResourceAccessor.GetCloseImage()
 		Me.cmdCancel.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
 		Me.cmdCancel.Location = New System.Drawing.Point(75, 3)
 		Me.cmdCancel.Name = "cmdCancel"
@@ -63,7 +63,7 @@ Partial Class frmPresets
 		'
 		Me.cmdLoad.DialogResult = System.Windows.Forms.DialogResult.Cancel
 		Me.cmdLoad.Dock = System.Windows.Forms.DockStyle.Fill
-		Me.cmdLoad.Image = ResourceAccessor.GetImage08()
+		Me.cmdLoad.Image = ResourceAccessor.GetOkImage()
 		Me.cmdLoad.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
 		Me.cmdLoad.Location = New System.Drawing.Point(3, 3)
 		Me.cmdLoad.Name = "cmdLoad"

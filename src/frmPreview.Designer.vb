@@ -48,7 +48,7 @@ Partial Class frmPreview
 		'
 		Me.cmdClose.DialogResult = System.Windows.Forms.DialogResult.OK
 		Me.cmdClose.Dock = System.Windows.Forms.DockStyle.Fill
-		Me.cmdClose.Image = ResourceAccessor.GetImage04()
+		Me.cmdClose.Image = ResourceAccessor.GetCloseImage()
 		Me.cmdClose.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
 		Me.cmdClose.Location = New System.Drawing.Point(147, 3)
 		Me.cmdClose.Name = "cmdClose"
