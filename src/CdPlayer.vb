@@ -319,7 +319,7 @@ Partial Public NotInheritable Class CdPlayer
     ''' <summary>
     ''' Opens the drive's door, or closes it when open; -1 is the drive of the last disc.
     ''' </summary>
-    Public Sub SetPriority(ByVal iDrive As Integer)
+    Public Sub EjectDrive(ByVal iDrive As Integer)
         On Error Resume Next
         If iDrive = -1 Then iDrive = iCDDrive
         BassCd.BASS_CD_Door(iDrive, IIf(BassCd.BASS_CD_DoorIsOpen(iDrive), BASSCDDoor.BASS_CD_DOOR_CLOSE, BASSCDDoor.BASS_CD_DOOR_OPEN))

@@ -148,9 +148,9 @@ Public Class frmPlayer
         Call ResetMenuBar()
         Dim iCount As Integer
 
-        Dim sController As Point = My.Settings.MLocation
-        Me.Left = sController.X
-        Me.Top = sController.Y
+        Dim ptLocation As Point = My.Settings.MLocation
+        Me.Left = ptLocation.X
+        Me.Top = ptLocation.Y
 
         ' Default folders are filled in and saved once, the first time each is empty.
         If Len(My.Settings.PLFolder) = 0 Then
@@ -270,7 +270,7 @@ Public Class frmPlayer
                 ' Removing the device while in CD mode brings back the parked user playlist and
                 ' leaves CD mode.
                 If bCDMode = True Then
-                    CDEjectOrLoad()
+                    CDEjected()
                 End If
             End If
         Else
@@ -303,13 +303,13 @@ Public Class frmPlayer
 
         ' BalanceBar runs 0 to 100. It is mapped to a pan of -1 to 1 in steps of 0.1. For example,
         ' 50 gives 0, 75 gives 0.5 and 0 gives -1.
-        Dim dVol As Single = Math.Round(((BalanceBar.GetValue - 50) * 2) / 100, 1)
+        Dim fPan As Single = Math.Round(((BalanceBar.GetValue - 50) * 2) / 100, 1)
         SeekBar.SetMaximum(lTime)
         SeekBar.SetMinimum(0)
         SeekBar.SetValue(0)
         ' Pan is applied again at every track start from the current BalanceBar position. A new
         ' track keeps the user's balance.
-        Call cBassMod.SetPan(dVol)
+        Call cBassMod.SetPan(fPan)
         Call DAGraphix.Graphix.DrawTime(TimeDisplay, SkinManager.PlayerBitmaps(0), "00:00:00")
 
         pPlay.Image = SkinManager.PlayerBitmaps(3)
@@ -378,7 +378,7 @@ Public Class frmPlayer
         End If
     End Sub
 
-    Private Sub ClosePMenu(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SystemMenu.Opening
+    Private Sub SystemMenu_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SystemMenu.Opening
         On Error Resume Next
         Call ResetMenuBar()
     End Sub
@@ -444,13 +444,13 @@ Public Class frmPlayer
         End If
     End Sub
 
-    Private Sub PlayerPriorityMenu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EjectDriveMenu(ByVal sender As Object, ByVal e As System.EventArgs)
         On Error Resume Next
         If TypeOf sender Is ToolStripItem Then
             Dim tmi As ToolStripMenuItem
             tmi = DirectCast(sender, ToolStripMenuItem)
 
-            cBassMod.SetPriority(CInt(tmi.Tag))
+            cBassMod.EjectDrive(CInt(tmi.Tag))
         End If
     End Sub
 
@@ -532,9 +532,9 @@ Public Class frmPlayer
 
         With frmPlaylist
             If .Visible Then
-                ' _spareCounter is handed to SetText with the playlist title, like iSongWindow for
+                ' The playlist's iSongWindow is handed to SetText with its title, like this one for
                 ' the main title. It is reset with it here.
-                ._spareCounter = 0
+                .iSongWindow = 0
                 Call DAGraphix.Graphix.ClearText(.pTitleText)
                 Call DAGraphix.Graphix.ClearText(.pTime)
             End If
@@ -853,15 +853,15 @@ Public Class frmPlayer
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Left Then
             EjectButton.Image = Nothing
-            cBassMod.SetPriority(-1)
+            cBassMod.EjectDrive(-1)
         ElseIf e.Button = Windows.Forms.MouseButtons.Right Then
             Dim x As Integer
             Dim sText As String
             For x = 0 To tCD.Count - 1
-                ' Each eject entry carries its tCD index as the tag. PlayerPriorityMenu passes
-                ' that tag to SetPriority, just as the left click passes -1.
+                ' Each eject entry carries its tCD index as the tag. EjectDriveMenu passes
+                ' that tag to EjectDrive, just as the left click passes -1.
                 sText = "Eject " + tCD(x).DrivePath.Replace("\", Nothing) + " Drive" & IIf(cBassMod.IsLoadedDevice(x), StringResources.GetString(-1397163596), StringResources.GetString(-1397163618))
-                Call HelpMenuHelper.AddMenuItem(EjectMenu, Nothing, AddressOf PlayerPriorityMenu, sText, CStr(x), ResourceAccessor.GetEjectImage(), IIf(x = 0, False, True), False, Shortcut.None)
+                Call HelpMenuHelper.AddMenuItem(EjectMenu, Nothing, AddressOf EjectDriveMenu, sText, CStr(x), ResourceAccessor.GetEjectImage(), IIf(x = 0, False, True), False, Shortcut.None)
             Next
             EjectMenu.Show(Me, Me.PointToClient(Cursor.Position))
         End If
@@ -978,8 +978,8 @@ Public Class frmPlayer
 
     Private Sub tbBal_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BalanceBar.ValueChanged
         On Error Resume Next
-        Dim dVol As Single = Math.Round(((BalanceBar.GetValue - 50) * 2) / 100, 1)
-        cBassMod.SetPan(dVol)
+        Dim fPan As Single = Math.Round(((BalanceBar.GetValue - 50) * 2) / 100, 1)
+        cBassMod.SetPan(fPan)
     End Sub
 
     Private Sub tbPos_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SeekBar.MouseDown
@@ -1027,7 +1027,7 @@ Public Class frmPlayer
 
             With frmPlaylist
                 If .Visible Then
-                    Call DAGraphix.Graphix.DrawString(.pTitleText, SkinManager.PlayerBitmaps(1), DAGraphix.Graphix.SetText(DATools.Tools.FormatNumber(My.Settings.PLCurrent + 1, 100, "0in") + ". " + DATools.Tools.NoExt(DATools.Tools.NoPath(cBassMod.GetFile, True), False), 17, ._spareCounter, My.Settings.GAutoScroll))
+                    Call DAGraphix.Graphix.DrawString(.pTitleText, SkinManager.PlayerBitmaps(1), DAGraphix.Graphix.SetText(DATools.Tools.FormatNumber(My.Settings.PLCurrent + 1, 100, "0in") + ". " + DATools.Tools.NoExt(DATools.Tools.NoPath(cBassMod.GetFile, True), False), 17, .iSongWindow, My.Settings.GAutoScroll))
                 End If
             End With
             Call DAGraphix.Graphix.DrawString(BitRateDisplay, SkinManager.PlayerBitmaps(1), Math.Round(cBassMod.GetBitRate).ToString)
@@ -1085,12 +1085,12 @@ Public Class frmPlayer
 
 #Region "CODE FOR HELPER ROUTINES"
 
-    Private Sub CDEjectOrLoad()
+    Private Sub CDEjected()
         On Error Resume Next
         ' This method touches forms and the playlist. When called off the UI thread, it re-enters
         ' itself through Invoke and does its work only on the UI thread.
         If Me.InvokeRequired Then
-            Me.Invoke(New MethodInvoker(AddressOf CDEjectOrLoad))
+            Me.Invoke(New MethodInvoker(AddressOf CDEjected))
         Else
             cPlayList = New cListBoxData(cTmpPlayList)
             With frmPlaylist
@@ -1102,11 +1102,11 @@ Public Class frmPlayer
         End If
     End Sub
 
-    Private Sub CDLoadAfterEject()
+    Private Sub CDLoaded()
         On Error Resume Next
-        ' Same marshalling as CDEjectOrLoad. The else branch runs only on the UI thread.
+        ' Same marshalling as CDEjected. The else branch runs only on the UI thread.
         If Me.InvokeRequired Then
-            Me.Invoke(New MethodInvoker(AddressOf CDLoadAfterEject))
+            Me.Invoke(New MethodInvoker(AddressOf CDLoaded))
         Else
             ' PLCurrent is reset to the first CD track, whether or not the playlist window is
             ' visible.
@@ -1136,7 +1136,7 @@ Public Class frmPlayer
             Dim icnt As Integer = 0
 
             ' The user's playlist is parked in cTmpPlayList before cPlayList is replaced by the CD
-            ' tracks. CDEjectOrLoad and FormClosing rebuild cPlayList from it.
+            ' tracks. CDEjected and FormClosing rebuild cPlayList from it.
             cTmpPlayList = New cListBoxData(cPlayList)
             cPlayList = New cListBoxData
 
@@ -1149,7 +1149,7 @@ Public Class frmPlayer
                 icnt += 1
             Next
 
-            Call CDLoadAfterEject()
+            Call CDLoaded()
         End If
     End Sub
 

@@ -10,7 +10,7 @@ Public Class frmPlaylist
     Public bCloseOnce As Boolean
     Dim bResizing As Boolean
     Dim lMouseDown As Point
-    Public _spareCounter As Integer
+    Public iSongWindow As Integer
     Private WithEvents cFolders As FileScanner
     Private WithEvents BGWRemoveSel As System.ComponentModel.BackgroundWorker
     Private WithEvents BGWRemoveDead As System.ComponentModel.BackgroundWorker

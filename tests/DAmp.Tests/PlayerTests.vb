@@ -34,7 +34,7 @@ Public Class PlayerTests
         Using frm As New frmPlayer
             frm.cPlayList = New cListBoxData
             frm.cPlayList.AddData("Track01.cda", "/cdrom", "00:01:00")
-            GetType(frmPlayer).GetMethod("CDLoadAfterEject", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
+            GetType(frmPlayer).GetMethod("CDLoaded", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
         End Using
         AppDomain.CurrentDomain.SetData("result", cSettings.PLCurrent)
     End Sub
