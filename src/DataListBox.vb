@@ -16,10 +16,10 @@ Partial Public NotInheritable Class DataListBox
 
     Private TopIndex As Integer
     ''' <summary>
-    ''' Holds the row height in pixels, taken from Font.Height, rather than a count of rows. Row r
-    ''' of the list is drawn at VisibleItems * (r - TopIndex).
+    ''' Holds the row height in pixels, taken from Font.Height. Row r of the list is drawn at
+    ''' ItemHeight * (r - TopIndex).
     ''' </summary>
-    Private VisibleItems As Integer
+    Private ItemHeight As Integer
 
     ''' <summary>
     ''' Keyboard cursor. Up and Down keep it within 0 to Count - 1, and Enter activates it.
@@ -256,7 +256,7 @@ Partial Public NotInheritable Class DataListBox
     Private Sub DataListBox_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
 
-        VisibleItems = Me.Font.Height
+        ItemHeight = Me.Font.Height
 
         ' -1 means no item is selected, so a double click before any click activates nothing.
         SelectedItem = -1
@@ -284,13 +284,13 @@ Partial Public NotInheritable Class DataListBox
         ' digits and a dot, and the duration column fits "00:00:00".
         Dim BorderLeft As Integer = GetTextSize(eventArgs.Graphics, "99999.")
         Dim BorderRight As Integer = GetTextSize(eventArgs.Graphics, "00:00:00")
-        ' The gradient spans one row. It uses VisibleItems as left by Load or the previous paint,
+        ' The gradient spans one row. It uses ItemHeight as left by Load or the previous paint,
         ' because that value is refreshed only after the brush is built.
-        Dim GradientRect As New Rectangle(0, 0, Me.Width, VisibleItems)
+        Dim GradientRect As New Rectangle(0, 0, Me.Width, ItemHeight)
 
         SelectAreaBrush = New LinearGradientBrush(GradientRect, Color.White, Color.DarkGray, LinearGradientMode.Vertical)
 
-        VisibleItems = Me.Font.Height
+        ItemHeight = Me.Font.Height
         eventArgs.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
 
         ' Keeps the last page full. Example: 50 items and 10 visible rows give NSY = 40, so a
@@ -324,26 +324,26 @@ Partial Public NotInheritable Class DataListBox
             ElseIf _items(Y) Then
                 FillColor = Me.BackColor
                 rect.X = 2
-                rect.Y = VisibleItems * (Y - TopIndex)
+                rect.Y = ItemHeight * (Y - TopIndex)
 
-                rect.Height = CInt(IIf(rect.Y > 0, rect.Y + VisibleItems, VisibleItems))
+                rect.Height = CInt(IIf(rect.Y > 0, rect.Y + ItemHeight, ItemHeight))
                 rect.Width = Me.Width - 4
 
-                eventArgs.Graphics.FillRectangle(SelectAreaBrush, 0, rect.Y, Me.Width, VisibleItems)
+                eventArgs.Graphics.FillRectangle(SelectAreaBrush, 0, rect.Y, Me.Width, ItemHeight)
             ElseIf Not MouseBtn1Down And Y = CursorPosition Then
                 FillColor = Me.BackColor
                 rect.X = 2
-                rect.Y = VisibleItems * (Y - TopIndex)
+                rect.Y = ItemHeight * (Y - TopIndex)
 
-                rect.Height = CInt(IIf(rect.Y > 0, rect.Y + VisibleItems, VisibleItems))
+                rect.Height = CInt(IIf(rect.Y > 0, rect.Y + ItemHeight, ItemHeight))
                 rect.Width = Me.Width - 4
 
-                eventArgs.Graphics.FillRectangle(SelectAreaBrush, 0, rect.Y, Me.Width, VisibleItems)
+                eventArgs.Graphics.FillRectangle(SelectAreaBrush, 0, rect.Y, Me.Width, ItemHeight)
             Else
                 FillColor = Me.ForeColor
                 rect.X = 2
-                rect.Y = VisibleItems * (Y - TopIndex)
-                rect.Height = CInt(IIf(rect.Y > 0, rect.Y * VisibleItems, VisibleItems))
+                rect.Y = ItemHeight * (Y - TopIndex)
+                rect.Height = CInt(IIf(rect.Y > 0, rect.Y * ItemHeight, ItemHeight))
 
             End If
 
@@ -576,7 +576,7 @@ Partial Public NotInheritable Class DataListBox
     Private Sub DataListBox_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         On Error Resume Next
         ' Example: with 13-pixel rows, Y = 40 gives row 3, counted from TopIndex.
-        MouseSelected = eventArgs.Y \ (VisibleItems)
+        MouseSelected = eventArgs.Y \ (ItemHeight)
     End Sub
 
     Private Sub DataListBox_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseWheel
@@ -588,10 +588,10 @@ Partial Public NotInheritable Class DataListBox
 
     'Public Functions
 
-    Public Sub SetData(ByVal bPlayList As cListBoxData)
+    Public Sub SetData(ByVal cPlayList As cListBoxData)
         On Error Resume Next
         ' GetData returns this new instance, not the object passed in.
-        _items = New cListBoxData(bPlayList)
+        _items = New cListBoxData(cPlayList)
         Me.Refresh()
     End Sub
 
@@ -655,16 +655,16 @@ Partial Public NotInheritable Class DataListBox
     Public Function GetVisibleRowCount() As Integer
         On Error Resume Next
         ' Partial rows are not counted: a height of 152 with 13-pixel rows gives 11.
-        GetVisibleRowCount = Me.Height \ VisibleItems
+        GetVisibleRowCount = Me.Height \ ItemHeight
     End Function
 
     ''' <summary>
-    ''' Refresh True clears all marks before marking NewIndex, while False only adds NewIndex to the
+    ''' ClearAll True clears all marks before marking NewIndex, while False only adds NewIndex to the
     ''' selection. Neither case repaints.
     ''' </summary>
-    Private Sub DeleteAllSelectionAndMarkItem(ByVal NewIndex As Integer, ByVal Refresh As Boolean)
+    Private Sub DeleteAllSelectionAndMarkItem(ByVal NewIndex As Integer, ByVal ClearAll As Boolean)
         On Error Resume Next
-        If Not Refresh Then
+        If Not ClearAll Then
             _items(NewIndex) = True
         Else
             For A As Int32 = 0 To _items.Count - 1
@@ -675,7 +675,7 @@ Partial Public NotInheritable Class DataListBox
 
     End Sub
 
-    Private Function GetTextSize(ByVal eventArgs As Graphics, ByVal tmpText As String) As Integer
+    Private Function GetTextSize(ByVal g As Graphics, ByVal tmpText As String) As Integer
         On Error Resume Next
         ' Empty text measures as 0 without calling the renderer.
         If tmpText = vbNullString Then Return 0
@@ -684,7 +684,7 @@ Partial Public NotInheritable Class DataListBox
         Dim textFlags As TextFormatFlags = Nothing
         textFlags = TextFormatFlags.NoClipping Or TextFormatFlags.NoPrefix Or TextFormatFlags.SingleLine Or TextFormatFlags.NoPadding
 
-        tSize = TextRenderer.MeasureText(eventArgs, tmpText, Font, tSize, textFlags)
+        tSize = TextRenderer.MeasureText(g, tmpText, Font, tSize, textFlags)
 
         GetTextSize = tSize.Width
     End Function

@@ -47,7 +47,7 @@ Public NotInheritable Class ItemMatcher
         mSearch = Search
     End Sub
 
-    Public Function IsCompatibleObject(ByVal Item As ListItem) As Boolean
+    Public Function IsMatch(ByVal Item As ListItem) As Boolean
         On Error Resume Next
         Return StrComp(Item.FText, mSearch.FText, CompareMethod.Text) = 0 AndAlso _
             StrComp(Item.FFolder.TrimEnd("\"c, "/"c), mSearch.FFolder.TrimEnd("\"c, "/"c), CompareMethod.Text) = 0

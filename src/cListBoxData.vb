@@ -122,7 +122,7 @@ Public Class cListBoxData
         search.FFolder = Folder
         search.FText = Title
         Dim Match As New ItemMatcher(search)
-        Return ListData.FindIndex(AddressOf Match.IsCompatibleObject)
+        Return ListData.FindIndex(AddressOf Match.IsMatch)
     End Function
 
     Public Sub Load(ByVal FileName As String)

@@ -46,7 +46,7 @@ Public Class frmOptions
         On Error Resume Next
 
         Dim iOpt As Integer
-        Dim iCount() As String = Nothing
+        Dim sExt() As String = Nothing
 
         ' While m_bOpts is True, setting the controls from the saved settings raises change events
         ' that must not enable Apply or alter the skin selection. The timer tick clears it once
@@ -115,10 +115,10 @@ Public Class frmOptions
             If My.Settings.MAudioExt.Length > 0 Then
                 ' A stored list such as "MP3;Ogg" becomes the keys "mp3" and "ogg" with the value
                 ' "TRUE". An empty or missing list leaves the table empty.
-                iCount = My.Settings.MAudioExt.Split(CChar(";"))
-                If Not iCount Is Nothing Then
-                    For iOpt = 0 To iCount.Length - 1
-                        HashtableRegistry.SetValue("AudioOptions", iCount(iOpt).ToLower, "TRUE")
+                sExt = My.Settings.MAudioExt.Split(CChar(";"))
+                If Not sExt Is Nothing Then
+                    For iOpt = 0 To sExt.Length - 1
+                        HashtableRegistry.SetValue("AudioOptions", sExt(iOpt).ToLower, "TRUE")
                     Next
                 End If
             End If
@@ -126,10 +126,10 @@ Public Class frmOptions
         'Video
         If Not My.Settings.MVideoExt Is Nothing Then
             If My.Settings.MVideoExt.Length > 0 Then
-                iCount = My.Settings.MVideoExt.Split(CChar(";"))
-                If Not iCount Is Nothing Then
-                    For iOpt = 0 To iCount.Length - 1
-                        HashtableRegistry.SetValue("VideoOptions", iCount(iOpt).ToLower, "TRUE")
+                sExt = My.Settings.MVideoExt.Split(CChar(";"))
+                If Not sExt Is Nothing Then
+                    For iOpt = 0 To sExt.Length - 1
+                        HashtableRegistry.SetValue("VideoOptions", sExt(iOpt).ToLower, "TRUE")
                     Next
                 End If
             End If
@@ -270,23 +270,23 @@ Public Class frmOptions
         My.Settings.GeneralMsn = MsnCheck.Checked
 
         My.Settings.MRecursive = RecursiveCheck.Checked
-        Dim sCount As String = HashtableRegistry.GetValuesText("AudioOptions")
-        If Not sCount Is Nothing Then
-            If sCount.Length > 0 Then
+        Dim sExt As String = HashtableRegistry.GetValuesText("AudioOptions")
+        If Not sExt Is Nothing Then
+            If sExt.Length > 0 Then
                 ' The table text comes back separated by spaces and is stored separated by
                 ' semicolons, so "mp3 ogg" is stored as "mp3;ogg". An empty result is stored as
                 ' Nothing instead of "".
-                My.Settings.MAudioExt = sCount.Replace(CChar(" "), CChar(";"))
+                My.Settings.MAudioExt = sExt.Replace(CChar(" "), CChar(";"))
             Else
                 My.Settings.MAudioExt = Nothing
             End If
         Else
             My.Settings.MAudioExt = Nothing
         End If
-        sCount = HashtableRegistry.GetValuesText("VideoOptions")
-        If Not sCount Is Nothing Then
-            If sCount.Length > 0 Then
-                My.Settings.MVideoExt = sCount.Replace(CChar(" "), CChar(";"))
+        sExt = HashtableRegistry.GetValuesText("VideoOptions")
+        If Not sExt Is Nothing Then
+            If sExt.Length > 0 Then
+                My.Settings.MVideoExt = sExt.Replace(CChar(" "), CChar(";"))
             Else
                 My.Settings.MVideoExt = Nothing
             End If
@@ -332,7 +332,7 @@ Public Class frmOptions
             End With
         End If
     End Sub
-    Private Sub lvSkins_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SkinLoadButton.Click
+    Private Sub cmdS_Load_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SkinLoadButton.Click
         On Error Resume Next
         If m_iSkinIdx > -1 Then
             With SkinManager.SkinEntries(m_iSkinIdx)
@@ -347,7 +347,7 @@ Public Class frmOptions
             End With
         End If
     End Sub
-    Private Sub lvSkins_PreviewDoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SkinPreviewButton.Click
+    Private Sub cmdS_Preview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SkinPreviewButton.Click
         On Error Resume Next
         If m_iSkinIdx > -1 Then
             With SkinManager.SkinEntries(m_iSkinIdx)
