@@ -1,5 +1,5 @@
 ''' <summary>
-''' EQ window. Ten band sliders and a reverb slider drive the engine in MainForm.cBassMod, and their
+''' EQ window. Ten band sliders and a reverb slider drive the engine in frmPlayer.cBassMod, and their
 ''' values are kept in settings.
 ''' </summary>
 Public Class frmEQ

@@ -320,7 +320,7 @@ Public Class frmPlaylist
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' The grip is a fixed rectangle in pBottomRight's own coordinates, exclusive at both
             ' ends (x 135..146, y 23..33), and does not follow the skin layout. The same test is
-            ' repeated in MouseMove at 771.
+            ' repeated in pBottomRight_MouseMove.
             If (e.X > 134 And e.X < 147 And e.Y > 22 And e.Y < 34) Then
                 Me.Cursor = Cursors.SizeNWSE
                 bResizing = True
@@ -334,8 +334,8 @@ Public Class frmPlaylist
     Private Sub pBottomRight_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pBottomRight.MouseMove
         On Error Resume Next
         ' While bResizing is True the Resize handler skips all layout, so the skin pieces stay put
-        ' during the drag. They are laid out once on mouse up at 788, which also stores the final
-        ' size.
+        ' during the drag. They are laid out once in pBottomRight_MouseUp, which also stores the
+        ' final size.
         If bResizing = False Then
             If (e.X > 134 And e.X < 147 And e.Y > 22 And e.Y < 34) Then
                 Me.Cursor = Cursors.SizeNWSE
@@ -381,9 +381,10 @@ Public Class frmPlaylist
                 If bChanged = True Then
                     If tbSlider.GetMaximum() > 0 Then
                         ' The slider value is turned into a top index through its text with a
-                        ' resource character removed. The same conversion is used at 1186 and
-                        ' 1207, and 1193 maps the other way, so all four must change together. The
-                        ' Maximum > 0 guard skips it when there is no range.
+                        ' resource character removed. The same conversion is used in
+                        ' lstPlayList_WheelScrolled and tbSlider_ValueChanged, and
+                        ' lstPlayList_TopIndexChanged maps the other way, so all four must change
+                        ' together. The Maximum > 0 guard skips it when there is no range.
                         lstPlayList.SetTopIndex(CInt(tbSlider.GetValue() - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing), False)
                     End If
                 End If
@@ -643,7 +644,7 @@ Public Class frmPlaylist
     Private Sub BGWRemoveDead_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGWRemoveDead.DoWork
         On Error Resume Next
         ' Reads the list box's items but removes from the player's cPlayList by index, so both
-        ' must hold their entries in the same order. Artist and Title together rebuild the full
+        ' must hold their entries in the same order. FFolder and FText together rebuild the full
         ' path, the same way PlayItem builds the path it plays.
         Dim cLC As cListBoxData = lstPlayList._items
         Dim i As Integer
@@ -690,7 +691,7 @@ Public Class frmPlaylist
             Dim m As ToolStripMenuItem = sender
             Select Case CInt(m.Tag)
                 Case 0
-                    ' Clearing PLFile leaves the Save dialog without a default name at 1122.
+                    ' Clearing PLFile leaves the Save dialog below without a default name.
                     My.Settings.PLFile = Nothing
                     With My.Forms.frmPlayer
                         .cPlayList = New cListBoxData()
