@@ -571,15 +571,14 @@ Module SkinManager
         fs = IO.File.Open(sFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
         sfileread = New System.IO.StreamReader(fs)
 
-        Dim sfileread_Offsetter As System.IO.StreamReader = sfileread
         ' The whole file is read into memory and both streams are closed before parsing, so the
         ' file is not held open during the section search.
-        Dim sOut As String = sfileread_Offsetter.ReadToEnd
+        Dim sOut As String = sfileread.ReadToEnd
 
         'ALWAYS CLOSE IT!!!
-        sfileread_Offsetter.Close()
-        sfileread_Offsetter.Dispose()
-        sfileread_Offsetter = Nothing
+        sfileread.Close()
+        sfileread.Dispose()
+        sfileread = Nothing
         'Don't leave the thing open!
         fs.Close()
         fs.Dispose()

@@ -385,7 +385,7 @@ Public Class frmPlaylist
                         ' lstPlayList_WheelScrolled and tbSlider_ValueChanged, and
                         ' lstPlayList_TopIndexChanged maps the other way, so all four must change
                         ' together. The Maximum > 0 guard skips it when there is no range.
-                        lstPlayList.SetTopIndex(CInt(tbSlider.GetValue() - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing), False)
+                        lstPlayList.SetTopIndex((tbSlider.GetValue() - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing), False)
                     End If
                 End If
             End If
@@ -805,7 +805,7 @@ Public Class frmPlaylist
             tbSlider.SetValue(iNew)
         End If
         If tbSlider.GetMaximum() > 0 Then
-            lstPlayList.SetTopIndex(CInt(tbSlider.GetValue() - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing), True)
+            lstPlayList.SetTopIndex((tbSlider.GetValue() - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing), True)
         End If
     End Sub
 
@@ -813,7 +813,7 @@ Public Class frmPlaylist
         On Error Resume Next
         ' Top indices above Maximum are not passed to the slider.
         If value <= tbSlider.GetMaximum() Then
-            tbSlider.SetValue(CInt(value - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing))
+            tbSlider.SetValue((value - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing))
         End If
     End Sub
 
@@ -827,7 +827,7 @@ Public Class frmPlaylist
     Private Sub tbSlider_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbSlider.ValueChanged
         On Error Resume Next
         If tbSlider.GetMaximum() > 0 Then
-            lstPlayList.SetTopIndex(CInt(tbSlider.GetValue() - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing), True)
+            lstPlayList.SetTopIndex((tbSlider.GetValue() - tbSlider.GetMaximum()).ToString.Replace(StringResources.GetString(-1397169838), Nothing), True)
         End If
     End Sub
 

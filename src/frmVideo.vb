@@ -153,13 +153,12 @@ Public Class frmVideo
                 Me.pFull.SetBounds(SkinManager.VideoLayout(40), Me.Height - CInt(SkinManager.VideoLayout(41)), SkinManager.VideoLayout(42), SkinManager.VideoLayout(43))
                 Me.ScreenButton.SetBounds(SkinManager.VideoLayout(44), Me.Height - CInt(SkinManager.VideoLayout(45)), SkinManager.VideoLayout(46), SkinManager.VideoLayout(47))
 
-                Dim iSize As Double, dNew As Size
+                Dim dNew As Size
                 Dim iMult As Single
-                iSize = 1
                 ' This works out to (client width minus side edges) / native width. Example:
                 ' client width 400, edges 8 + 8, native 320x240 gives 1 + 64/320 = 1.2. The height
                 ' is then 1.2*240 + 20 + 38 = 346 with corners 20 and 38 high.
-                iMult = iSize + ((Me.ClientSize.Width - (Me.pLeft.Width + Me.RightEdge.Width) - Me.iOrigSize.Width) / Me.iOrigSize.Width)
+                iMult = 1 + ((Me.ClientSize.Width - (Me.pLeft.Width + Me.RightEdge.Width) - Me.iOrigSize.Width) / Me.iOrigSize.Width)
                 dNew.Width = Me.ClientSize.Width
                 dNew.Height = CInt(iMult * Me.iOrigSize.Height + Me.TopLeftCorner.Height + Me.BottomLeftCorner.Height)
                 ' Setting ClientSize raises Resize again. The nested pass gets the same width and
@@ -175,10 +174,9 @@ Public Class frmVideo
                 ' count. Example: width 1280 and native 320x240 give 4 * 240 = 960 high, and form
                 ' height 1024 gives Top = 512 - 480 = 32.
                 Me.VideoWindow.SetBounds(0, 0, Me.Width, Me.Height)
-                Dim iSize As Double, dNew As Size
+                Dim dNew As Size
                 Dim iMult As Single
-                iSize = 1
-                iMult = iSize + ((Me.ClientSize.Width - Me.iOrigSize.Width) / Me.iOrigSize.Width)
+                iMult = 1 + ((Me.ClientSize.Width - Me.iOrigSize.Width) / Me.iOrigSize.Width)
                 dNew.Width = Me.ClientSize.Width
                 dNew.Height = CInt(iMult * Me.iOrigSize.Height)
                 Me.VideoWindow.ClientSize = dNew
@@ -259,7 +257,7 @@ Public Class frmVideo
     Private Sub pTopSize1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pTopSize1.MouseMove
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            Me.Location = CType(Me.Location + (e.Location - Me.mOPos), Point)
+            Me.Location = Me.Location + (e.Location - Me.mOPos)
             My.Settings.VLocation = Me.Location
             My.Settings.Save()
         End If
@@ -275,7 +273,7 @@ Public Class frmVideo
     Private Sub TitleBar_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitleBar.MouseMove
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            Me.Location = CType(Me.Location + (e.Location - Me.mOPos), Point)
+            Me.Location = Me.Location + (e.Location - Me.mOPos)
             My.Settings.VLocation = Me.Location
             My.Settings.Save()
         End If
@@ -291,7 +289,7 @@ Public Class frmVideo
     Private Sub TopEdgeGrip2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TopEdgeGrip2.MouseMove
         On Error Resume Next
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            Me.Location = CType(Me.Location + (e.Location - Me.mOPos), Point)
+            Me.Location = Me.Location + (e.Location - Me.mOPos)
             My.Settings.VLocation = Me.Location
             My.Settings.Save()
         End If
