@@ -42,7 +42,7 @@ Module SkinManager
     ''' SkinEntries is left as it is. FindSkins is declared WithEvents, so assigning a new scanner
     ''' moves the ScanCompleted handler to it and detaches the old one.
     ''' </summary>
-    Public Sub StartSkinWatcher()
+    Public Sub StartSkinScan()
         On Error Resume Next
 
         Dim DirName As String = DATools.Tools.MainDIR(StringResources.GetString(-1397177423))
@@ -522,11 +522,11 @@ Module SkinManager
     End Sub
 
     ''' <summary>
-    ''' Replaces table saveTo with the key=value lines of section line from sFile. The table is
+    ''' Replaces table saveTo with the key=value lines of section sSection from sFile. The table is
     ''' dropped and recreated first, so keys from an earlier file never survive. When the section is
     ''' missing, the table is left empty.
     ''' </summary>
-    Private Sub ReadSectionToTable(sFile As String, line As String, saveTo As String)
+    Private Sub ReadSectionToTable(sFile As String, sSection As String, saveTo As String)
         On Error Resume Next
         'Read COORDINATES
         Call HashtableRegistry.DropTable(saveTo)
@@ -535,8 +535,8 @@ Module SkinManager
         Dim i As Integer
         Dim lsArray As String()
 
-        'now, read line in sFile and load it into an array
-        Dim sFileAsArray As String() = ReadSection(sFile, line)
+        'now, read sSection in sFile and load it into an array
+        Dim sFileAsArray As String() = ReadSection(sFile, sSection)
         If sFileAsArray Is Nothing = True Then Exit Sub
 
         For i = 0 To sFileAsArray.Length - 1
@@ -557,7 +557,7 @@ Module SkinManager
     ''' absent or the section is empty, sResult stays Nothing and its Split raises. On Error Resume
     ''' Next then lets the function end with its default Nothing.
     ''' </summary>
-    Private Function ReadSection(sFile As String, line As String) As String()
+    Private Function ReadSection(sFile As String, sSection As String) As String()
         On Error Resume Next
 
         Dim sDelimiter As String() = New String(0) {StringResources.GetString(-1397168392)}
@@ -591,9 +591,9 @@ Module SkinManager
             ' Is there any content in the current index.
             If Len(sbs(i)) > 0 Then
                 ' The header must match the whole line, compared without case, so spaces around
-                ' the header text stop the match. Lowering line changes nothing, given the Text
+                ' the header text stop the match. Lowering sSection changes nothing, given the Text
                 ' comparison.
-                If StrComp(sbs(i), StringResources.GetString(-1397176828) & line.ToLower & StringResources.GetString(-1397176708), Microsoft.VisualBasic.CompareMethod.Text) = 0 Then
+                If StrComp(sbs(i), StringResources.GetString(-1397176828) & sSection.ToLower & StringResources.GetString(-1397176708), Microsoft.VisualBasic.CompareMethod.Text) = 0 Then
                     ' Collecting starts on the line after the header and stops at the first line
                     ' whose first character equals the header prefix. So only the first section
                     ' with this name is read. If no later header follows, collecting runs to the

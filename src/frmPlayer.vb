@@ -144,7 +144,7 @@ Public Class frmPlayer
         Call SkinManager.LoadSkinBitmaps(DATools.Tools.MainDIR(My.Settings.SkinFile))
         Call SkinManager.ApplyFormLayout(Me)
         Call SkinManager.ApplySkinToForm(Me)
-        Call SkinManager.StartSkinWatcher()
+        Call SkinManager.StartSkinScan()
         Call ResetMenuBar()
         Dim iCount As Integer
 
