@@ -201,7 +201,7 @@ Partial Public NotInheritable Class CdPlayer
     ''' <summary>
     ''' Resumes from the position where Pause left it or SetPosition put it.
     ''' </summary>
-    Public Sub PlayPause()
+    Public Sub ResumePlay()
         On Error Resume Next
         Bass.BASS_ChannelPlay(streamHandle, False)
     End Sub

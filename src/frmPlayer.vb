@@ -774,7 +774,7 @@ Public Class frmPlayer
                 Call DASpec.Spectrum.ClearSpectrum(PBSpec)
             Else
                 PauseButton.Image = Nothing
-                Call cBassMod.PlayPause()
+                Call cBassMod.ResumePlay()
             End If
         End If
     End Sub
@@ -993,7 +993,7 @@ Public Class frmPlayer
     Private Sub tbPos_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SeekBar.MouseUp
         On Error Resume Next
         cBassMod.SetPosition(SeekBar.GetValue)
-        cBassMod.PlayPause()
+        cBassMod.ResumePlay()
         bPauseResume = False
         ' lLastTime is reset so that a backward seek is still drawn. PlayTimer only redraws when
         ' the position moves past lLastTime.

@@ -80,7 +80,7 @@ Public Class CdPlayerTests
         cPlayer.SetPosition(3)
         Thread.Sleep(100)
         Assert.Equal(3, cPlayer.GetPosition, 2)
-        cPlayer.PlayPause()
+        cPlayer.ResumePlay()
         Thread.Sleep(200)
         Assert.Equal(BASSActive.BASS_ACTIVE_PLAYING, cPlayer.GetState)
         Assert.InRange(cPlayer.GetPosition, 3.1, 3.6)
