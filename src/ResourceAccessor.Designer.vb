@@ -33,7 +33,7 @@ Friend Module ResourceAccessor
         resourceCulture = value
     End Sub
 
-    Friend Function GetImage01() As System.Drawing.Bitmap
+    Friend Function GetBlindImage() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("Pattern_blind", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
