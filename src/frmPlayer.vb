@@ -406,7 +406,7 @@ Public Class frmPlayer
         End If
     End Sub
 
-    Private Sub OptionsMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HelpMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
         On Error Resume Next
         If TypeOf sender Is ToolStripItem Then
             Dim tmi As ToolStripMenuItem
@@ -488,10 +488,10 @@ Public Class frmPlayer
         On Error Resume Next
         Dim i As Integer
         Dim tsmi As ToolStripMenuItem = HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397163749), StringResources.GetString(-1397163508), ResourceAccessor.GetHelpImage(), False, False, Shortcut.None)
-        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397165021), StringResources.GetString(-1397163508), ResourceAccessor.GetHelpContentsImage(), False, False, Shortcut.F1)
-        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397164930), StringResources.GetString(-1397165705), ResourceAccessor.GetHelpIndexImage(), True, False, Shortcut.ShiftF1)
-        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397163407), Nothing, True, False, Shortcut.None)
-        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf OptionsMenuClick, StringResources.GetString(-1397168250), StringResources.GetString(-1397163760), ResourceAccessor.GetAboutImage(), True, False, Shortcut.None)
+        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf HelpMenuClick, StringResources.GetString(-1397165021), StringResources.GetString(-1397163508), ResourceAccessor.GetHelpContentsImage(), False, False, Shortcut.F1)
+        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf HelpMenuClick, StringResources.GetString(-1397164930), StringResources.GetString(-1397165705), ResourceAccessor.GetHelpIndexImage(), True, False, Shortcut.ShiftF1)
+        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf HelpMenuClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397163407), Nothing, True, False, Shortcut.None)
+        Call HelpMenuHelper.AddMenuItem(Nothing, tsmi, AddressOf HelpMenuClick, StringResources.GetString(-1397168250), StringResources.GetString(-1397163760), ResourceAccessor.GetAboutImage(), True, False, Shortcut.None)
         Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397169838), StringResources.GetString(-1397165705), Nothing, True, False, Shortcut.None)
         Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397167354), StringResources.GetString(-1397163407), ResourceAccessor.GetEqualizerImage(), True, My.Settings.EQWindow, Shortcut.None)
         Call HelpMenuHelper.AddMenuItem(SystemMenu, Nothing, AddressOf SystemMenuClick, StringResources.GetString(-1397164757), StringResources.GetString(-1397163760), ResourceAccessor.GetPlaylistImage(), True, My.Settings.PLWindow, Shortcut.None)
